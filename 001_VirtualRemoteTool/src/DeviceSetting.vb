@@ -22,6 +22,12 @@ Public Class DeviceSetting
         WinUSB = 5
     End Enum
 
+    '入力端子コード
+    Public Enum InputTerminal As Byte
+        Computer1 = &H11
+        PC2 = &H21
+    End Enum
+
     ''' <summary>
     ''' COMM_AUTO is 0 and COMM_n has the value n, so a value equals its port number.
     ''' COMPORT_MAX is 257, one past COMM_256.

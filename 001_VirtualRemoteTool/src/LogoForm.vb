@@ -1,6 +1,8 @@
 Imports System.IO
 Imports System.Runtime.InteropServices
 Imports Microsoft.VisualBasic.Compatibility
+Imports VirtualRemoteTool.ProfileFunctions
+Imports VirtualRemoteTool.ProfileSubFunctions
 
 Public Class LogoForm
 

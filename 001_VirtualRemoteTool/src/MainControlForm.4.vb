@@ -723,6 +723,10 @@ Partial Public Class MainControlForm
                     MessageBoxIcon.Error)
     End Sub
 
+    Private Sub LogoCommErrorMsgDraw(ByVal errno As Integer)
+        CommErrorMsgDraw(errno)
+    End Sub
+
     Private Sub CommErrorMsgDraw(ByVal errno As Integer)
         Dim msgTitle As String
         Dim msgBody As String

@@ -915,7 +915,7 @@ LABEL_SKIP_CHECK_RESOLUTION:
                     ' so it is also the bar maximum.
                     uamax = LogoAuthorityStatus
 
-                    Dim ProgForm As LogoProgressForm = New LogoProgressForm
+                    Dim ProgForm As WaitProgressForm = New WaitProgressForm
                     ProgForm.ProgressBarMax = uamax
                     ProgForm.Show(ProgressForm)
                     ' Lets the progress form paint before the first funcSetLogo call.
@@ -1030,4 +1030,8 @@ LABEL_SKIP_CHECK_RESOLUTION:
 
         Return result
     End Function
+    Private Function LogoTransExecuteChopin2Proc(ByVal LogoParam As LogoActionEventArgs) As Integer
+        Return ErrorCodeTable.Execute.DoNotSupport
+    End Function
+
 End Class

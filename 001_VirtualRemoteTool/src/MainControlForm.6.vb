@@ -1417,4 +1417,8 @@ Partial Public Class MainControlForm
     End Function
 
 
+    Private Function LogoPasswordSettingsPretreatmentProc(ByRef PasswordStatus As Byte, ByRef RequestCode As String) As Integer
+        Return ErrorCodeTable.Execute.DoNotSupport
+    End Function
+
 End Class

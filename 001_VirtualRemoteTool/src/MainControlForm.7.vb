@@ -91,4 +91,7 @@ Partial Public Class MainControlForm
 
 #End Region
 
+    Private Sub ShowWizardForm()
+    End Sub
+
 End Class

@@ -45,8 +45,6 @@ Partial Public Class MainControlForm
     Friend WithEvents imgCheckedIcons As System.Windows.Forms.ImageList
     Friend WithEvents mnuOptDevSelWinUSB As System.Windows.Forms.ToolStripMenuItem
 
-    '受信タイムアウト値(ms)
-    Private Const TRANSPORT_TIMEOUT As Integer = 5000 '5s
     ''' <summary>
     ''' In ms like the timeouts: 1000 is one second.
     ''' </summary>
@@ -69,10 +67,6 @@ Partial Public Class MainControlForm
     ''' </summary>
     Private Const LOGO_TRANSPORT_TIMEOUT_SIO As Integer = 30000
 
-    ''' <summary>
-    ''' Serial search uses 2000 ms, under the 5000 ms general timeout.
-    ''' </summary>
-    Private Const TRANSPORT_TIMEOUT_SIO_SEARCH As Integer = 2000       '2s
 
     'State
     Private Const STATE_RESET_ALL As Byte = &H0
@@ -115,10 +109,6 @@ Partial Public Class MainControlForm
 
     'Chopin
     Private Const LOGO_BINDATA_HEADER_SIZE As Integer = 80
-    ''' <summary>
-    ''' &amp;H400 is 1024.
-    ''' </summary>
-    Private Const LOGO_BINDATA_WRITE_SIZE = &H400
     Private Const LOGO_BINDATA_WRITE_TIMEOUT As Integer = 30000
     Private Const LOGO_UPDATEMODE_END_TIMEOUT As Integer = 10000
 

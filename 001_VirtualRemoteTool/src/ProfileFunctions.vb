@@ -522,6 +522,11 @@ Public Class ProfileFunctions
         OnlyJpeg
         OnlyFullColorPng
         JpegAndPng
+        'LogoForm の呼び名
+        JpegSupport = OnlyBitmap
+        PngAndGifSupport = ALL
+        Sf_f3Standard = OnlyJpeg
+        PNGImage = OnlyFullColorPng
     End Enum
 
     ''' <summary>
@@ -536,6 +541,8 @@ Public Class ProfileFunctions
         ResolutionLimit
         ExternalDefine
         QuarterResolutionLimit
+        Resolution32multiples = MultipleLimit
+        FontResolution32multiples = MultipleLimit2
     End Enum
 
     ''' <summary>
@@ -544,6 +551,7 @@ Public Class ProfileFunctions
     Public Enum RunLengthEncodingTypeVal
         None
         Chopin
+        Take1 = Chopin
     End Enum
 
     ''' <summary>

@@ -35,6 +35,7 @@ Public Class ProfileSubFunctions
     Public Enum LogoSupportImageSizeVal As Integer
         OneSector
         FourSector
+        LimitUnder32768byte = FourSector
     End Enum
 
     ' @@@005 add start

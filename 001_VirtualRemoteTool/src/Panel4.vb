@@ -1,0 +1,7 @@
+''' <summary>
+''' Wizard step 4.
+''' </summary>
+Public Class Panel4
+    Inherits PanelBase
+
+End Class

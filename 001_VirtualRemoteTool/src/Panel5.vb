@@ -1,0 +1,7 @@
+''' <summary>
+''' Wizard step 5.
+''' </summary>
+Public Class Panel5
+    Inherits PanelBase
+
+End Class
