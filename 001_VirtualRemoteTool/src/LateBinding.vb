@@ -15,14 +15,14 @@ Public Class LateBinding
 
     '・ DLLの動的な読込み。
     Private Declare Function LoadLibrary Lib "kernel32" Alias "LoadLibrary" _
-        (ByVal lpLibFileName As String) As Integer
+        (ByVal lpLibFileName As String) As IntPtr
 
     '・ DLLの解放。
     Private Declare Function FreeLibrary Lib "kernel32" Alias "FreeLibrary" _
-        (ByVal hLibModule As Integer) As Integer
+        (ByVal hLibModule As IntPtr) As Integer
     '・ 関数アドレスの取得。
     Private Declare Function GetProcAddress Lib "kernel32" Alias "GetProcAddress" _
-        (ByVal hModule As Integer, ByVal lpProcName As String) As Integer
+        (ByVal hModule As IntPtr, ByVal lpProcName As String) As IntPtr
 
 #End Region
 
