@@ -1,9 +1,10 @@
-' Stand-in for Microsoft.VisualBasic.Compatibility (the VB6 compatibility library), which is not
-' to be had here: only the member the program calls.
-Namespace Microsoft.VisualBasic.Compatibility.VB6
-    Public Module Support
-        Public Function GetItemString(ByVal LB As System.Windows.Forms.ListControl, ByVal Index As Integer) As String
-            Return CType(LB, Object).Items(Index).ToString()
-        End Function
-    End Module
-End Namespace
+' Stands in for Microsoft.VisualBasic.Compatibility's VB6 support module, which Mono doesn't ship:
+' only GetItemString, the one member LogoForm calls.
+Imports System.Windows.Forms
+
+Public Module VB6
+    ''' <summary>The text of item Index of a ComboBox, as the list shows it.</summary>
+    Public Function GetItemString(ByVal Box As ComboBox, ByVal Index As Integer) As String
+        Return Box.GetItemText(Box.Items(Index))
+    End Function
+End Module
