@@ -1,0 +1,8 @@
+Public Class StartTests
+
+    <Fact>
+    Public Sub TemporaryBuildCheck()
+        Assert.Equal(0, ErrorCodeTable.Success)
+    End Sub
+
+End Class
