@@ -157,7 +157,7 @@ Partial Public Class MainControlForm
     Private m_I2CFreq As Integer
     Private m_I2CTOut As Integer
 
-    Private m_CommLogic As Integer '次回起動時のDDC/CIロジック（デフォルト=0）
+    Private m_CommLogic As Integer 'DDC/CIロジック（-1=自動、起動時にコマンドラインから）
     Private m_CommLog As Boolean  '通信ログを取るか（横着）
     Private m_PasswordStatus As Boolean   'ロゴ転送用パスワードステータス
     Private m_RequestCode As String       '認証コード（暗号化前パスワード）
