@@ -215,7 +215,7 @@ Public Class ToolbarForm
         End If
     End Sub
 
-    Private Sub picSystemMenu_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picSystemMenu.MouseDown
+    Private Sub picSystemMenu_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picSystemMenu.MouseClick
         ctxToolbarMenuStrip.Show(picSystemMenu, New Point(0, picSystemMenu.Height))
     End Sub
 
@@ -256,25 +256,23 @@ Public Class ToolbarForm
     End Sub
 
     ''' <summary>
-    ''' Esc hides the bar as it hides the remote; Alt+F4 is swallowed so the bar is not closed.
+    ''' Esc hides the bar as it hides the remote, F1 opens help; Alt+F4 is swallowed so the bar is
+    ''' not closed.
     ''' </summary>
     Private Sub ToolbarForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.Alt AndAlso e.KeyCode = Keys.F4 Then
             e.Handled = True
-        ElseIf e.KeyCode = Keys.Escape AndAlso e.Modifiers = Keys.None Then
+        ElseIf (e.KeyCode = Keys.Escape OrElse e.KeyCode = Keys.F1) AndAlso e.Modifiers = Keys.None Then
             e.Handled = True
             If IsProcessing Then Exit Sub
             Dim e2 As New VRTActionEventArgs
-            e2.UserAction = VRTActionEventArgs.Action.HideToolbar
+            If e.KeyCode = Keys.Escape Then
+                e2.UserAction = VRTActionEventArgs.Action.HideToolbar
+            Else
+                e2.UserAction = VRTActionEventArgs.Action.ViewHelp
+            End If
             RaiseEvent VRTUserAction(Me, e2)
         End If
-    End Sub
-
-    Private Sub ToolbarForm_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
-        Dim e As New VRTActionEventArgs
-        e.UserAction = VRTActionEventArgs.Action.ViewHelp
-        RaiseEvent VRTUserAction(Me, e)
-        hlpevent.Handled = True
     End Sub
 
     ''' <summary>
