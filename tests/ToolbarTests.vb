@@ -8,7 +8,11 @@ Public Class ToolbarTests
     Private Shared Function StartToolbar() As MainControlForm
         Host.LanSettings()
         Host.Setting("OptionSetting", "Skin", "False")
-        Return Host.Start()
+        Dim frm As MainControlForm = Host.Start()
+        ' Under the test runner Application.StartupPath is the runner's folder, not the one holding
+        ' Profile.ini.
+        frm.Profile = New ProfileManeger(AppDomain.CurrentDomain.BaseDirectory)
+        Return frm
     End Function
 
     Private Shared Function Tool(ByVal frm As MainControlForm, ByVal name As String) As Button
