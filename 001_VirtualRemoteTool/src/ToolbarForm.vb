@@ -128,10 +128,6 @@ Public Class ToolbarForm
         Return img
     End Function
 
-    Private Sub ToolbarForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
-        Me.TopMost = AppCtlInf.AppOption.AppOption.ZOder
-    End Sub
-
     Private Sub ToolbarButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         If IsProcessing Then Exit Sub
 
