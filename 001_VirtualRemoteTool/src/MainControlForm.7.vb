@@ -142,6 +142,10 @@ Partial Public Class MainControlForm
     End Sub
 
     Private Sub WizardSelActionProc(ByVal e As WizardActionEventArgs)
+        ' A step still running (its waits pump messages) is not started again; its result comes.
+        If IsProcessing AndAlso (e.Action = WizardActionEventArgs.WizardAction.NextClick OrElse _
+                                 e.Action = WizardActionEventArgs.WizardAction.FirstStep) Then Return
+
         Select Case e.Action
             Case WizardActionEventArgs.WizardAction.NextClick
                 ' Step 1 and a success go on; a failed step runs again, except that a projector
@@ -431,7 +435,8 @@ Partial Public Class MainControlForm
             Next
         End If
 
-        If AppCtlInf.GetCurrentPjInfo.SignalStatus = SignalStatus.Unknown Then
+        ' The demo has no signal to tell.
+        If (Not IsDemo) AndAlso (AppCtlInf.GetCurrentPjInfo.SignalStatus = SignalStatus.Unknown) Then
             WizardStepResult(r, WizardControlInfo.WizardCondition.ErrNoSignal)
             Return
         End If
