@@ -5,9 +5,9 @@
    Returns: >= 0 success; -1 open pending; -2 unknown id or bad parameter; -3 the projector answers "not
    supported" (or a logo too big for it); -4 send failure, open: connection refused; -5 receive failure
    (timeout, closed, bad checksum), open: host not found; -6 open: timeout; -9 wrong password
-   (PJSetPassword / PJDeletePassword); -10 other (socket, file); -11 wrong logo passcode / password
-   (PJGetLogoAuthority[Get2], ErrorCodeTable.Logo.NotAgreement); -12 refused in the projector's current
-   power state or mode (PJCOM_ERR_UNSELECTABLE_MODE). */
+   (PJSetPassword / PJDeletePassword); -10 other (socket, file); -21 refused in the projector's current
+   power state or mode (PJCOM_ERR_UNSELECTABLE_MODE); -400 wrong logo passcode / password
+   (PJGetLogoAuthority[Get2], ErrorCodeTable.Logo.NotAgreement). Values as GlobalDefine.vb has them. */
 #include <errno.h>
 #include <netdb.h>
 #include <poll.h>
@@ -19,7 +19,7 @@
 #include <unistd.h>
 
 typedef unsigned char u8;
-enum { NOT_AGREEMENT = -11, UNSELECTABLE = -12, MAXC = 16 };
+enum { NOT_AGREEMENT = -400, UNSELECTABLE = -21, MAXC = 16 };
 static struct { int fd, dev, st, err; long t0; } C[MAXC]; /* st 0 free, 1 connecting, 2 open */
 static int tmo[2] = {5000, 5000}, resend[2], cycle, ddclen = 32, ddcopt[8], ddcwait[2], logotmo = 30000;
 static FILE *lg;
