@@ -57,7 +57,11 @@ static int reply(u8 *o, const u8 *q, const u8 *d, int n) {
     o[n + 5] = s & 255;
     return n + 6;
 }
-static int refuse(u8 *o, const u8 *q, int e) { u8 d = e; int r = reply(o, q, &d, 1); o[0] = q[0] | 0xA0; o[6] += 0x80; return r; }
+static int refuse(u8 *o, const u8 *q, int e) {
+    o[0] = q[0] | 0xA0; o[1] = q[1]; o[2] = q[2]; o[3] = 0; o[4] = 1; o[5] = e;
+    o[6] = (o[0] + o[1] + o[2] + 1 + e) & 255;
+    return 7;
+}
 static int same(const u8 *p, int n, const char *s) { return n == (int)strlen(s) && !memcmp(p, s, n); }
 static void take(char *dst, const u8 *p, int n) { if (n > 63) n = 63; memcpy(dst, p, n); dst[n] = 0; }
 static void put(u8 *d, const char *s, int n) { strncpy((char *)d, s, n); }
