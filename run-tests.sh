@@ -14,7 +14,7 @@ if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:97
   for i in $(seq 50); do [ -S /tmp/.X11-unix/X97 ] && break; sleep 0.1; done
 fi
-"$OUT/projector" >/tmp/projector.log 2>&1 &
+"$OUT/projector" --warmup-ms 600 --cooling-ms 600 >/tmp/projector.log 2>&1 &
 PJ=$!
 sleep 0.3
 

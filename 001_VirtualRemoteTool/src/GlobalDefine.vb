@@ -79,7 +79,7 @@ Public Enum ModelId
 End Enum
 
 Public Enum CommStateCode
-    Busy = 1
+    Busy = &H7FFFFFFF
 End Enum
 
 ''' <summary>

@@ -30,7 +30,7 @@
 typedef unsigned char u8;
 static const char *host = "127.0.0.1", *logo_out, *mname = "PNX-SIM1", *pname = "Stand-in PJ",
     *mfield = "PNX-SIM1", *oem = "PELVINEX", *derived = "SIM", *reqcode;
-static int port = 7142, warm = 3000, cool = 3000, verbose, base = 1, mid = 40, mtype = 1, year = 20,
+static int port = 7142, warm = 3000, cool = 3000, verbose, base = 255, mid = 18, mtype = 0, year = 8,
     platform = 1, pw = 1280, ph = 800, lstat = 1, lfmt = 1, sbcode = 0;
 static unsigned laddr = 0x100000, lmax = 0x100000;
 static char passcode[64], password[64], rq[40];
