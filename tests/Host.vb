@@ -1,4 +1,5 @@
 Imports System.Collections.Concurrent
+Imports System.Net.Sockets
 Imports System.Threading
 
 ''' <summary>
@@ -40,6 +41,31 @@ Friend Module Host
         done.Wait()
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
+
+    ''' <summary>Starts the stand-in projector on port with args and waits until it listens.</summary>
+    Public Function Projector(ByVal port As Integer, ByVal args As String) As Process
+        Dim p As Process = Process.Start(New ProcessStartInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "projector"), "--port " & port & " " & args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        p.StandardOutput.ReadLine()
+        Return p
+    End Function
+
+    ''' <summary>Sends one frame (checksum added) to the stand-in projector and returns its reply.</summary>
+    Public Function Pj(ByVal port As Integer, ByVal ParamArray q() As Byte) As Byte()
+        Using c As New TcpClient("127.0.0.1", port)
+            Dim f(q.Length) As Byte
+            q.CopyTo(f, 0)
+            For Each b As Byte In q
+                f(q.Length) = CByte((f(q.Length) + b) And &HFF)
+            Next
+            c.GetStream().Write(f, 0, f.Length)
+            Dim r(63) As Byte
+            Dim n As Integer = 0
+            While n < 5 OrElse n < 6 + (r(3) And 15) * 256 + r(4)
+                n += c.GetStream().Read(r, n, r.Length - n)
+            End While
+            Return r
+        End Using
+    End Function
 
     Public Sub Setting(ByVal section As String, ByVal key As String, ByVal value As String)
         Directory.CreateDirectory(SettingsDir)

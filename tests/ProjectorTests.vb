@@ -4,12 +4,6 @@
 ''' </summary>
 Public Class ProjectorTests
 
-    Private Shared Function Projector(ByVal port As Integer, ByVal args As String) As Process
-        Dim p As Process = Process.Start(New ProcessStartInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "projector"), "--port " & port & " " & args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        p.StandardOutput.ReadLine() ' listening
-        Return p
-    End Function
-
     ''' <summary>Opens a LAN link as funcConnectDeviceOpen does: open, then poll while pending (bounded).</summary>
     Private Shared Function Open(ByVal sdk As PelviNexCtlIf, ByVal port As String) As Integer
         Dim name(128), num(128) As Byte

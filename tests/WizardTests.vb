@@ -1,35 +1,8 @@
-Imports System.Net.Sockets
-
 ''' <summary>
 ''' The setup wizard (J17) as the start shows it with "use assist" on, against a stand-in projector
 ''' of its own (port and state per test).
 ''' </summary>
 Public Class WizardTests
-
-    ''' <summary>Starts the stand-in projector on port with args and waits until it listens.</summary>
-    Private Shared Function Projector(ByVal port As Integer, ByVal args As String) As Process
-        Dim p As Process = Process.Start(New ProcessStartInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "projector"), "--port " & port & " " & args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        p.StandardOutput.ReadLine()
-        Return p
-    End Function
-
-    ''' <summary>Sends one frame (checksum added) to the stand-in projector and returns its reply.</summary>
-    Private Shared Function Pj(ByVal port As Integer, ByVal ParamArray q() As Byte) As Byte()
-        Using c As New TcpClient("127.0.0.1", port)
-            Dim f(q.Length) As Byte
-            q.CopyTo(f, 0)
-            For Each b As Byte In q
-                f(q.Length) = CByte((f(q.Length) + b) And &HFF)
-            Next
-            c.GetStream().Write(f, 0, f.Length)
-            Dim r(63) As Byte
-            Dim n As Integer = 0
-            While n < 5 OrElse n < 6 + (r(3) And 15) * 256 + r(4)
-                n += c.GetStream().Read(r, n, r.Length - n)
-            End While
-            Return r
-        End Using
-    End Function
 
     Private Shared Function StartWizard(ByVal port As Integer) As MainControlForm
         Host.LanSettings()
