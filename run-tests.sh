@@ -1,9 +1,10 @@
 #!/usr/bin/env bash
-# Builds everything (C# part, VB part, stubs/) and runs all tests against the stand-in projector
-# under Xvfb. Prints 'N passed, N failed'; exits 1 when a test fails.
+# Builds everything (C# part, VB part, stubs/) and runs all tests under Xvfb; the tests start the
+# stand-in projectors they need. Prints 'N passed, N failed'; exits 1 when a test fails.
 set -u
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
+export XDG_CONFIG_HOME=$(mktemp -d)
 dotnet build -c Release tests/Tests.vbproj 2>&1 | grep -E "error|Warn|Elapsed" || true
 OUT=tests/bin/Release/net48
 [ -f "$OUT/Tests.dll" ] || { echo "0 passed, 1 failed"; exit 1; }
@@ -14,13 +15,10 @@ if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:97
   for i in $(seq 50); do [ -S /tmp/.X11-unix/X97 ] && break; sleep 0.1; done
 fi
-"$OUT/projector" --warmup-ms 600 --cooling-ms 600 >/tmp/projector.log 2>&1 &
-PJ=$!
-sleep 0.3
 
 RUNNER=$(find ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48 -name xunit.console.exe | head -1)
 (cd "$OUT" && mono --debug "$RUNNER" Tests.dll -noshadow -parallel none -xml result.xml)
-kill $PJ ${XVFB:-} 2>/dev/null
+[ -n "${XVFB:-}" ] && kill $XVFB 2>/dev/null
 
 python3 - "$OUT/result.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
