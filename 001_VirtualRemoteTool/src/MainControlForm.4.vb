@@ -723,8 +723,42 @@ Partial Public Class MainControlForm
                     MessageBoxIcon.Error)
     End Sub
 
+    ''' <summary>
+    ''' Logo upload errors: LOGO_ERR12, and for the communication codes the same second line
+    ''' CommErrorMsgDraw shows. -99 is the user's own cancel and shows nothing.
+    ''' </summary>
     Private Sub LogoCommErrorMsgDraw(ByVal errno As Integer)
-        CommErrorMsgDraw(errno)
+        Dim msgTitle As String
+        Dim msgBody As String
+
+        If errno = -99 Then
+            Exit Sub
+        End If
+
+        Dim ShowFrm As Form
+        ShowFrm = Me.FrmManeger.GetShowForm()
+        If ShowFrm Is Nothing Then
+            ShowFrm = Me
+        End If
+
+        msgTitle = Me.m_Resources.GetString("CommonAppName")
+        msgBody = Me.m_Resources.GetString("LOGO_ERR12")
+        Select Case errno
+            Case -2 'コントロールID不整合
+                msgBody = msgBody & vbCrLf & Me.m_Resources.GetString("COMM_ERR31")
+            Case -3 'プロジェクタ対応コマンドでない場合
+                msgBody = msgBody & vbCrLf & Me.m_Resources.GetString("COMM_ERR2")
+            Case -4 '送信失敗
+                msgBody = msgBody & vbCrLf & Me.m_Resources.GetString("CommErrTrans")
+            Case -5  '受信失敗
+                msgBody = msgBody & vbCrLf & Me.m_Resources.GetString("CommErrReceive")
+        End Select
+        MessageBox.Show(ShowFrm, _
+                    msgBody, _
+                    msgTitle, _
+                    MessageBoxButtons.OK, _
+                    MessageBoxIcon.Error)
+
     End Sub
 
     Private Sub CommErrorMsgDraw(ByVal errno As Integer)

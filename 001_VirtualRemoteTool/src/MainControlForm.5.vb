@@ -1030,8 +1030,155 @@ LABEL_SKIP_CHECK_RESOLUTION:
 
         Return result
     End Function
+    ''' <summary>
+    ''' Flash-write upload for LogoExtensionLimit 1 models (serial link, projector in standby): asks
+    ''' the projector where the logo goes and how large it may be, rewrites the file's header for
+    ''' that address, switches the projector to logo update mode and connects again in that mode,
+    ''' has the header checked, writes the whole file in LOGO_BINDATA_WRITE_SIZE blocks and ends the
+    ''' mode. Returns Success, -8888 when the file is not smaller than the size the projector
+    ''' reports (kept in m_ChopinMaxLogoSize for the form), -9999 when the upload failed after
+    ''' update mode was entered, -99 when the user stopped it, or a device error from before.
+    ''' </summary>
     Private Function LogoTransExecuteChopin2Proc(ByVal LogoParam As LogoActionEventArgs) As Integer
-        Return ErrorCodeTable.Execute.DoNotSupport
+        Dim result As Integer = ErrorCodeTable.Success
+        Dim ProgressForm As System.Windows.Forms.Form = Nothing
+        Dim message As String = Nothing
+        Dim Func As ProfileModel
+        Dim Status, Format, Res As Byte
+        Dim FlashAddr As UInt32
+        Dim MaxSize, Horizontal, Vertical As Integer
+        Dim LogoData() As Byte = Nothing
+        ' 進捗ダイアログを取得する
+        ProgressForm = FrmManeger.GetShowForm()
+        If (ProgressForm Is Nothing) Then
+            ProgressForm = Me
+        End If
+
+        ' カーソルを砂時計にする
+        ProgressForm.Cursor = Cursors.WaitCursor
+
+        '---Get Function----------
+        Func = CurrentProfile
+        '-------------------------
+
+        If (Func.Func.SetLogo = False) Then
+            message = m_Resources.GetString("OTHER_9015")
+        ElseIf (AppCtlInf.GetCurrentPjInfo.IsPowerOn = True) Then
+            ' The logo memory is written in standby only.
+            message = m_Resources.GetString("LOGO_TurnOffMsg")
+        ElseIf (Func.Func.UseLogoRunLengthEncoding = False) OrElse (LogoParam.RunLengthEncoding = False) OrElse _
+                (Func.Func.RunLengthEncodingType <> LogoParam.RunLengthEncodingType) Then
+            message = m_Resources.GetString("NotSupportTransferFormatLogoImage")
+        Else
+            result = CommSdk.PjGetLogoParameters(CommDevId, Status, Format, FlashAddr, MaxSize, Horizontal, Vertical)
+            If (result < ErrorCodeTable.Success) Then
+                LogoCommErrorMsgDraw(result)
+            Else
+                LogoData = System.IO.File.ReadAllBytes(LogoParam.ImageFile)
+                ' The projector's own limit replaces the profile's; the form shows it on -8888.
+                m_ChopinMaxLogoSize = MaxSize
+                If (LogoData.Length >= MaxSize) Then
+                    message = m_Resources.GetString("LOGO_ErrorMaxSizeChgMsg")
+                    result = -8888
+                ElseIf (LogoParam.BitmapWidth > Horizontal) OrElse (LogoParam.BitmapHeight > Vertical) Then
+                    message = m_Resources.GetString("LOGO_ERR15")
+                    message = AppendStringMsg(message, Horizontal.ToString)
+                    message = AppendStringMsg(message, Vertical.ToString)
+                End If
+            End If
+        End If
+
+        If (message = Nothing) AndAlso (result >= ErrorCodeTable.Success) Then
+            RemakeLogoBindataHeader(LogoData, Func.LogoExtParams.ModelField, Func.LogoExtParams.OEMField, Func.LogoExtParams.DerivedField, _
+                                    LogoData.Length - LOGO_BINDATA_HEADER_SIZE, FlashAddr)
+
+            result = CommSdk.PjSetLogoUpdateMode(CommDevId, Res)
+            ' A refusal (Res not 0) is reported as the projector not taking the command.
+            If (result >= ErrorCodeTable.Success) AndAlso (Res <> 0) Then
+                result = -3
+            End If
+
+            If (result < ErrorCodeTable.Success) Then
+                LogoCommErrorMsgDraw(result)
+            Else
+                ' The projector changes to update mode; the link is opened again in that mode.
+                WaitDoEvents(Func.LogoExtParams.ChgWriteModeAfterWait)
+                result = -9999
+
+                If (ConnectLogoUpdateModePJProc() = OK) Then
+                    CommSdk.PJCommDevSetAckTimeoutAndReSendCount(PJCOMM_DEV_FOR_PJCOMM, LOGO_BINDATA_WRITE_TIMEOUT, 0)
+
+                    If (CommSdk.PjSetLogoHeaderInfoCheck(CommDevId, LogoData, 0, LOGO_BINDATA_HEADER_SIZE, Res) >= ErrorCodeTable.Success) AndAlso (Res = 0) Then
+                        Dim ProgForm As WaitProgressForm = New WaitProgressForm
+                        Dim i As Integer
+                        Dim Length As Integer
+
+                        ProgForm.ProgressBarMax = LogoData.Length
+                        ProgForm.Show(ProgressForm)
+                        Application.DoEvents()
+
+                        ' The whole file, header included, goes to FlashAddr onwards.
+                        For i = 0 To LogoData.Length - 1 Step LOGO_BINDATA_WRITE_SIZE
+                            Length = Math.Min(LOGO_BINDATA_WRITE_SIZE, LogoData.Length - i)
+                            If (CommSdk.PJFlashRomWriteProc(CommDevId, FlashAddr + i, LogoData, i, Length, Res) < ErrorCodeTable.Success) OrElse (Res <> 0) Then
+                                Exit For
+                            End If
+                            ProgForm.ProgressBarValue = i + Length
+                            Application.DoEvents()
+
+                            'Cancel?
+                            If ProgForm.IsCancel Then
+                                ProgressForm.Cursor = Cursors.Default
+                                If MessageBox.Show(ProgressForm, m_Resources.GetString("LOGO_ERR9"), m_Resources.GetString("CommonAppName"), _
+                                                   MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.OK Then
+                                    result = -99
+                                    Exit For
+                                End If
+                                ProgForm.CancelStatus = False
+                                ProgressForm.Cursor = Cursors.WaitCursor
+                            End If
+                        Next
+
+                        ProgForm.Close()
+                        ProgForm.Dispose()
+
+                        ' Every block written: ending update mode makes the projector take the logo.
+                        If (i >= LogoData.Length) Then
+                            CommSdk.PJCommDevSetAckTimeoutAndReSendCount(PJCOMM_DEV_FOR_PJCOMM, LOGO_UPDATEMODE_END_TIMEOUT, 0)
+                            If (CommSdk.PjSetLogoUpdateModeEnd(CommDevId, Res) >= ErrorCodeTable.Success) AndAlso (Res = 0) Then
+                                result = ErrorCodeTable.Success
+                            End If
+                        End If
+                    End If
+
+                    CommSdk.PJCommDevSetAckTimeoutAndReSendCount(PJCOMM_DEV_FOR_PJCOMM, TRANSPORT_TIMEOUT, 0)
+                End If
+
+                If (result = ErrorCodeTable.Success) Then
+                    WaitDoEvents(Func.LogoExtParams.RebootWait)
+                    ProgressForm.Cursor = Cursors.Default
+                    MessageBox.Show(ProgressForm, m_Resources.GetString("LOGO_WIN28") & ControlChars.CrLf & m_Resources.GetString("LOGO_ACPowerOnMsg"), _
+                                    m_Resources.GetString("CommonAppName"), MessageBoxButtons.OK)
+                Else
+                    ' Update mode is left without taking what was written.
+                    funcPJLogoTransferEnd(CommDevId)
+                    If (result = -9999) Then
+                        message = m_Resources.GetString("LOGO_ERR12")
+                    End If
+                End If
+            End If
+        End If
+
+        ProgressForm.Cursor = Cursors.Default
+
+        If message <> Nothing Then
+            Dim Title As String = m_Resources.GetString("CommonAppName")
+            MessageBox.Show(ProgressForm, message, Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+
+        funcDeviceClose(False)
+
+        Return result
     End Function
 
 End Class

@@ -1277,7 +1277,8 @@ Partial Public Class MainControlForm
         ' Without it, bytes from an earlier header would sit between the fields.
         Array.Clear(headArray, 0, LOGO_BINDATA_HEADER_SIZE)
 
-        Dim tbuf(20) As Byte
+        ' Big enough for the first string (23 characters); StrToByte throws on a shorter buffer.
+        Dim tbuf(LOGO_BINDATA_HEADER_SIZE - 1) As Byte
 
         CommonLib.StrToByte(tbuf, LOGO_BINDATA_HEADER_STR_CALTETIX)
 
@@ -1417,8 +1418,49 @@ Partial Public Class MainControlForm
     End Function
 
 
+    '----------------------------------------------------------------------------------------------------------------------
+    '   ロゴパスワード設定画面の前処理（パスワードの状態と利用コードの取得）
+    '----------------------------------------------------------------------------------------------------------------------
     Private Function LogoPasswordSettingsPretreatmentProc(ByRef PasswordStatus As Byte, ByRef RequestCode As String) As Integer
-        Return ErrorCodeTable.Execute.DoNotSupport
+        Dim MsgErr As String = Nothing
+        Dim FrmShow As Form
+        Dim Result As Integer
+
+        ' -134 until CommStartProc runs, as in LogoPasswordSettingsExecuteProc.
+        Result = -134
+
+        FrmShow = FrmManeger.GetShowForm
+        If (FrmShow Is Nothing) Then
+            FrmShow = Me
+        End If
+        FrmShow.Cursor = Cursors.WaitCursor
+
+        If (AppCtlInf.GetCurrentPjInfo.IsConnected = False) Then
+            MsgErr = m_Resources.GetString("MsgErrorNoConnection")
+        Else
+            ' CommStartProc shows its own errors.
+            Result = CommStartProc(False)
+        End If
+
+        ' Status first, then the request code, as LogoTransExecuteProc asks them.
+        If (Result >= OK_NO) Then
+            Result = funcGetLogoPasswordStatus(CommDevId, PasswordStatus)
+            If (Result >= OK_NO) Then
+                Result = funcGetLogoRequestCode(CommDevId, RequestCode)
+            End If
+            If (Result < OK_NO) Then
+                CommErrorMsgDraw(Result)
+            End If
+        End If
+
+        FrmShow.Cursor = Cursors.Default
+        If (MsgErr <> Nothing) Then
+            MessageBox.Show(FrmShow, MsgErr, m_Resources.GetString("CommonAppName"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+
+        funcDeviceClose(False)
+
+        Return Result
     End Function
 
 End Class
