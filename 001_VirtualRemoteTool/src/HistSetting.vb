@@ -89,7 +89,7 @@ Public Class HistSetting
     End Function
 
     ''' <summary>
-    ''' Returns False when Idx is outside 1..10 or LogoSelCnt is already 10. LogoSelCnt is never
+    ''' Returns False when Idx is outside 1..10 or LogoSelCnt is above 10. LogoSelCnt is never
     ''' changed here.
     ''' </summary>
     Public Function SetLogoImgFile(ByVal Idx As Integer, ByVal hist As String) As Boolean
@@ -98,7 +98,7 @@ Public Class HistSetting
             SetLogoImgFile = False
         Else
             '追加
-            If (Me.LogoSelCnt + 1) > HistSetting.LOGO_SEL_HIST_MAX Then
+            If Me.LogoSelCnt > HistSetting.LOGO_SEL_HIST_MAX Then
                 SetLogoImgFile = False
             Else
                 m_LogoSel(Idx - 1) = hist
