@@ -186,6 +186,7 @@ namespace AxLEADLib
             return b;
         }
 
+        // Files go through managed streams, so MONO_IOMAP's path mapping applies to them too.
         public short Save(string name, short format, short bits, short quality, short multiPage)
         {
             if (Image == null) throw Fail(ErrorConstants.ERROR_NO_BITMAP, "Save");
@@ -202,12 +203,12 @@ namespace AxLEADLib
                     var ep = new EncoderParameters(1);
                     // LEAD's quality factor: 2 is the finest, higher compresses more.
                     ep.Param[0] = new EncoderParameter(System.Drawing.Imaging.Encoder.Quality, (long)Math.Max(1, 102 - quality));
-                    using (var b = FromPixels(px, w, h, PixelFormat.Format24bppRgb)) b.Save(name, enc, ep);
+                    using (var b = FromPixels(px, w, h, PixelFormat.Format24bppRgb)) using (var f = File.Create(name)) b.Save(f, enc, ep);
                 }
                 else if (format == FILE_PNG && bits == 24)
-                    using (var b = FromPixels(px, w, h, PixelFormat.Format24bppRgb)) b.Save(name, ImageFormat.Png);
+                    using (var b = FromPixels(px, w, h, PixelFormat.Format24bppRgb)) using (var f = File.Create(name)) b.Save(f, ImageFormat.Png);
                 else if (format == FILE_PNG && bits == 8)
-                    using (var b = Indexed(px, w, h)) b.Save(name, ImageFormat.Png);
+                    using (var b = Indexed(px, w, h)) using (var f = File.Create(name)) b.Save(f, ImageFormat.Png);
                 else if (format == FILE_GIF)
                     throw Fail(ErrorConstants.ERROR_LZW_LOCKED, "GIF LZW support is locked");
                 else
