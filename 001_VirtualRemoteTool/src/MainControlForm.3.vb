@@ -679,6 +679,8 @@ Partial Public Class MainControlForm
 
                             RaiseEvent ChangeLogoPasswordStatus(PasswordStatus, RequestCode, True)
                         Else
+                            ' Enabled first: Mono ignores Close on a disabled form.
+                            FrmManeger.LogoPasswordSetFrm.Enabled = True
                             FrmManeger.LogoPasswordSetFrm.Close()
                         End If
                     End If
