@@ -1,5 +1,4 @@
 Imports System.Drawing.Imaging
-Imports System.Net.Sockets
 
 ''' <summary>
 ''' Logo upload and logo password (J18, J19) through LogoForm and the host, each against its own
@@ -21,10 +20,7 @@ Public Class LogoTests
     Private Shared Function Projector(ByVal port As Integer, ByVal args As String) As Process
         Directory.CreateDirectory(Dir)
         File.Delete(Received)
-        Dim p As Process = Process.Start(New ProcessStartInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "projector"),
-            "--port " & port & " --logo-out " & Received & " " & args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Assert.NotNull(p.StandardOutput.ReadLine()) ' listening, or the port is taken
-        Return p
+        Return Host.Projector(port, "--logo-out " & Received & " " & args)
     End Function
 
     Private Shared Function Picture(ByVal name As String, ByVal w As Integer, ByVal h As Integer, ByVal format As ImageFormat, ByVal colors As Integer) As String
@@ -48,8 +44,8 @@ Public Class LogoTests
         If serial Then
             Host.Setting("DeviceSetting", "Device", "Serial")
             Host.Setting("DeviceSetting", "CommPort", "1")
+            Environment.SetEnvironmentVariable("PELVINEX_PROJECTOR", "127.0.0.1:" & port)
         End If
-        Environment.SetEnvironmentVariable("PELVINEX_PROJECTOR", "127.0.0.1:" & port)
         Host.Setting("HistSetting", "LogoSelCnt", images.Length.ToString())
         For i As Integer = 1 To images.Length
             Host.Setting("HistSetting", "LogoSel" & i, images(i - 1))
@@ -92,21 +88,6 @@ Public Class LogoTests
         lf.cboSelFile.SelectedIndex = index
         Host.Idle(Main)
     End Sub
-
-    ''' <summary>The projector's logo password status, asked directly (03 BD 03 03, [7]).</summary>
-    Private Shared Function PasswordSet(ByVal port As Integer) As Integer
-        Using c As New TcpClient("127.0.0.1", port)
-            Dim r(8) As Byte
-            Dim n As Integer = 0
-            Dim k As Integer = 1
-            c.GetStream().Write(New Byte() {3, &HBD, 0, 0, 2, 3, 3, &HC8}, 0, 8)
-            While n < r.Length AndAlso k > 0
-                k = c.GetStream().Read(r, n, r.Length - n)
-                n += k
-            End While
-            Return r(7)
-        End Using
-    End Function
 
     <Fact>
     Public Sub PasscodeModel_PngAsBmp_JpegAsIs_OverSizeRefused()
@@ -210,6 +191,7 @@ Public Class LogoTests
                          End Try
                      End Sub)
         Finally
+            Environment.SetEnvironmentVariable("PELVINEX_PROJECTOR", Nothing)
             pj.Kill()
         End Try
     End Sub
@@ -228,7 +210,7 @@ Public Class LogoTests
                              f.txtNewPassword.Text = "abc1"
                              f.txtCnfPassword.Text = "abc1"
                              Act(f.btnOK)
-                             Assert.Equal(1, PasswordSet(7182))
+                             Assert.Equal(1, Host.Pj(7182, 3, &HBD, 0, 0, 2, 3, 3)(7))
 
                              ' Changing needs the old password: a wrong one is refused and the form stays.
                              Act(lf.btnPasswordSettings)
@@ -261,7 +243,7 @@ Public Class LogoTests
                              Act(f.optDelPassword)
                              f.txtNowPassword.Text = "def2"
                              Act(f.btnOK)
-                             Assert.Equal(0, PasswordSet(7182))
+                             Assert.Equal(0, Host.Pj(7182, 3, &HBD, 0, 0, 2, 3, 3)(7))
                          Finally
                              Host.Quit(Main)
                          End Try
