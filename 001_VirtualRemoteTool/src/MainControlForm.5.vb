@@ -1030,6 +1030,7 @@ LABEL_SKIP_CHECK_RESOLUTION:
 
         Return result
     End Function
+
     ''' <summary>
     ''' Flash-write upload for LogoExtensionLimit 1 models (serial link, projector in standby): asks
     ''' the projector where the logo goes and how large it may be, rewrites the file's header for
