@@ -30,16 +30,25 @@ Partial Class LogoPasscodeForm
         'lblMessage
         '
         resources.ApplyResources(Me.lblMessage, "lblMessage")
+        Me.lblMessage.Location = New System.Drawing.Point(12, 12)
+        Me.lblMessage.Size = New System.Drawing.Size(296, 20)
+        Me.lblMessage.TabIndex = 0
         Me.lblMessage.Name = "lblMessage"
         '
         'lblPasscode
         '
         resources.ApplyResources(Me.lblPasscode, "lblPasscode")
+        Me.lblPasscode.Location = New System.Drawing.Point(12, 44)
+        Me.lblPasscode.Size = New System.Drawing.Size(90, 20)
+        Me.lblPasscode.TabIndex = 1
         Me.lblPasscode.Name = "lblPasscode"
         '
         'txtPasscode
         '
         resources.ApplyResources(Me.txtPasscode, "txtPasscode")
+        Me.txtPasscode.Location = New System.Drawing.Point(108, 42)
+        Me.txtPasscode.Size = New System.Drawing.Size(200, 20)
+        Me.txtPasscode.TabIndex = 2
         Me.txtPasscode.MaxLength = 128
         Me.txtPasscode.Name = "txtPasscode"
         Me.txtPasscode.UseSystemPasswordChar = True
@@ -47,6 +56,9 @@ Partial Class LogoPasscodeForm
         'btnOK
         '
         resources.ApplyResources(Me.btnOK, "btnOK")
+        Me.btnOK.Location = New System.Drawing.Point(128, 82)
+        Me.btnOK.Size = New System.Drawing.Size(86, 27)
+        Me.btnOK.TabIndex = 3
         Me.btnOK.Name = "btnOK"
         Me.btnOK.UseVisualStyleBackColor = True
         '
@@ -54,6 +66,9 @@ Partial Class LogoPasscodeForm
         '
         Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         resources.ApplyResources(Me.btnCancel, "btnCancel")
+        Me.btnCancel.Location = New System.Drawing.Point(222, 82)
+        Me.btnCancel.Size = New System.Drawing.Size(86, 27)
+        Me.btnCancel.TabIndex = 4
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.UseVisualStyleBackColor = True
         '
@@ -61,6 +76,7 @@ Partial Class LogoPasscodeForm
         '
         Me.AcceptButton = Me.btnOK
         resources.ApplyResources(Me, "$this")
+        Me.ClientSize = New System.Drawing.Size(320, 120)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnCancel
         Me.Controls.Add(Me.lblMessage)

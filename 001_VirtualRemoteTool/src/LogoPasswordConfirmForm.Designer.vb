@@ -32,26 +32,41 @@ Partial Class LogoPasswordConfirmForm
         'lblMessage
         '
         resources.ApplyResources(Me.lblMessage, "lblMessage")
+        Me.lblMessage.Location = New System.Drawing.Point(12, 12)
+        Me.lblMessage.Size = New System.Drawing.Size(336, 20)
+        Me.lblMessage.TabIndex = 0
         Me.lblMessage.Name = "lblMessage"
         '
         'lblRequestCodeTitle
         '
         resources.ApplyResources(Me.lblRequestCodeTitle, "lblRequestCodeTitle")
+        Me.lblRequestCodeTitle.Location = New System.Drawing.Point(12, 44)
+        Me.lblRequestCodeTitle.Size = New System.Drawing.Size(110, 20)
+        Me.lblRequestCodeTitle.TabIndex = 1
         Me.lblRequestCodeTitle.Name = "lblRequestCodeTitle"
         '
         'lblRequestCode
         '
         resources.ApplyResources(Me.lblRequestCode, "lblRequestCode")
+        Me.lblRequestCode.Location = New System.Drawing.Point(128, 44)
+        Me.lblRequestCode.Size = New System.Drawing.Size(220, 20)
+        Me.lblRequestCode.TabIndex = 2
         Me.lblRequestCode.Name = "lblRequestCode"
         '
         'lblPassword
         '
         resources.ApplyResources(Me.lblPassword, "lblPassword")
+        Me.lblPassword.Location = New System.Drawing.Point(12, 74)
+        Me.lblPassword.Size = New System.Drawing.Size(110, 20)
+        Me.lblPassword.TabIndex = 3
         Me.lblPassword.Name = "lblPassword"
         '
         'txtPassword
         '
         resources.ApplyResources(Me.txtPassword, "txtPassword")
+        Me.txtPassword.Location = New System.Drawing.Point(128, 72)
+        Me.txtPassword.Size = New System.Drawing.Size(220, 20)
+        Me.txtPassword.TabIndex = 4
         Me.txtPassword.MaxLength = 128
         Me.txtPassword.Name = "txtPassword"
         Me.txtPassword.UseSystemPasswordChar = True
@@ -59,6 +74,9 @@ Partial Class LogoPasswordConfirmForm
         'btnOK
         '
         resources.ApplyResources(Me.btnOK, "btnOK")
+        Me.btnOK.Location = New System.Drawing.Point(168, 112)
+        Me.btnOK.Size = New System.Drawing.Size(86, 27)
+        Me.btnOK.TabIndex = 5
         Me.btnOK.Name = "btnOK"
         Me.btnOK.UseVisualStyleBackColor = True
         '
@@ -66,6 +84,9 @@ Partial Class LogoPasswordConfirmForm
         '
         Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         resources.ApplyResources(Me.btnCancel, "btnCancel")
+        Me.btnCancel.Location = New System.Drawing.Point(262, 112)
+        Me.btnCancel.Size = New System.Drawing.Size(86, 27)
+        Me.btnCancel.TabIndex = 6
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.UseVisualStyleBackColor = True
         '
@@ -73,6 +94,7 @@ Partial Class LogoPasswordConfirmForm
         '
         Me.AcceptButton = Me.btnOK
         resources.ApplyResources(Me, "$this")
+        Me.ClientSize = New System.Drawing.Size(360, 150)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnCancel
         Me.Controls.Add(Me.lblMessage)

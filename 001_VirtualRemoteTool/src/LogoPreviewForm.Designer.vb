@@ -28,6 +28,9 @@ Partial Class LogoPreviewForm
         'picPreview
         '
         resources.ApplyResources(Me.picPreview, "picPreview")
+        Me.picPreview.Location = New System.Drawing.Point(8, 8)
+        Me.picPreview.Size = New System.Drawing.Size(480, 360)
+        Me.picPreview.TabIndex = 0
         Me.picPreview.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.picPreview.Name = "picPreview"
         Me.picPreview.SizeMode = System.Windows.Forms.PictureBoxSizeMode.CenterImage
@@ -37,6 +40,9 @@ Partial Class LogoPreviewForm
         '
         Me.btnClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
         resources.ApplyResources(Me.btnClose, "btnClose")
+        Me.btnClose.Location = New System.Drawing.Point(400, 380)
+        Me.btnClose.Size = New System.Drawing.Size(88, 27)
+        Me.btnClose.TabIndex = 1
         Me.btnClose.Name = "btnClose"
         Me.btnClose.UseVisualStyleBackColor = True
         '
@@ -44,6 +50,7 @@ Partial Class LogoPreviewForm
         '
         Me.AcceptButton = Me.btnClose
         resources.ApplyResources(Me, "$this")
+        Me.ClientSize = New System.Drawing.Size(496, 418)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnClose
         Me.Controls.Add(Me.picPreview)
