@@ -16,7 +16,9 @@ if [ -z "${DISPLAY:-}" ]; then
   for i in $(seq 50); do [ -S /tmp/.X11-unix/X97 ] && break; sleep 0.1; done
 fi
 
-RUNNER=$(find ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48 -name xunit.console.exe | head -1)
+# The runner sits beside the tests: under Mono the program finds its files (Profile.ini) in the runner's folder.
+cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* "$OUT"/
+RUNNER=xunit.console.exe
 (cd "$OUT" && mono --debug "$RUNNER" Tests.dll -noshadow -parallel none -xml result.xml)
 [ -n "${XVFB:-}" ] && kill $XVFB 2>/dev/null
 
