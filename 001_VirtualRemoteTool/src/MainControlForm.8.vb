@@ -55,6 +55,8 @@ Partial Public Class MainControlForm
 
         Me.Location = New Point(AppCtlInf.AppOption.Position.MainLeft, AppCtlInf.AppOption.Position.MainTop)
         tsktrayNotifyIcon.Visible = True
+        ' The host window only carries the tray icon (Opacity 0 hides it only where windows blend).
+        BeginInvoke(New MethodInvoker(AddressOf Hide))
 
         Dim StartAction As New VRTActionEventArgs()
         If AppCtlInf.AppOption.AppOption.UseAssist = OptionSetting.UseAssistStatus.Used Then
