@@ -28,7 +28,7 @@ Namespace My.Resources
         Friend Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
-                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("WindowsApplication1.ToolbarImageResBig", GetType(ToolbarImageResBig).Assembly)
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("VirtualRemoteTool.ToolbarImageResBig", GetType(ToolbarImageResBig).Assembly)
                     resourceMan = temp
                 End If
                 Return resourceMan
@@ -163,7 +163,7 @@ Namespace My.Resources
         Friend Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
-                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("WindowsApplication1.ToolbarImageResSml", GetType(ToolbarImageResSml).Assembly)
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("VirtualRemoteTool.ToolbarImageResSml", GetType(ToolbarImageResSml).Assembly)
                     resourceMan = temp
                 End If
                 Return resourceMan
