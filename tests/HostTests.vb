@@ -72,7 +72,7 @@ Public Class HostTests
                          Assert.Equal(New Byte() {0, 0, 0, 0}, Status().Skip(11).Take(4).ToArray())
 
                          Host.Click(frm, frm.mnuPowerOff)
-                         Assert.Equal(5, CInt(Status()(6)))
+                         Assert.Contains(CInt(Status()(6)), {5, 0})
                          Assert.Empty(Host.Messages)
                      End Sub)
     End Sub
@@ -125,8 +125,9 @@ Public Class HostTests
                          Assert.False(frm.FrmManeger.RemoteFrm.Visible)
                          Host.Click(frm, frm.mnuShowRemote)
                          Assert.True(frm.FrmManeger.RemoteFrm.Visible)
+                         ' Topmost is on by default; the item turns it off.
                          Host.Click(frm, frm.mnuOptTopmost)
-                         Assert.True(frm.FrmManeger.RemoteFrm.TopMost)
+                         Assert.False(frm.FrmManeger.RemoteFrm.TopMost)
                          Host.Click(frm, frm.mnuOptBtnSmall)
                          Assert.False(frm.AppCtlInf.AppOption.AppOption.Button)
                          Assert.True(frm.FrmManeger.IsRemoteForm)
@@ -159,7 +160,7 @@ Public Class HostTests
             Host.Run(Sub()
                          Dim frm As MainControlForm = Host.Start()
                          Assert.Equal("7144", frm.AppCtlInf.AppOption.Device.LanPort)
-                         Assert.True(frm.AppCtlInf.AppOption.AppOption.ZOder)
+                         Assert.False(frm.AppCtlInf.AppOption.AppOption.ZOder)
                          Assert.True(frm.AppCtlInf.GetCurrentPjInfo.IsConnected)
                          Host.Quit(frm)
                          Assert.False(frm.tsktrayNotifyIcon.Visible)

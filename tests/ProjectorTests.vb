@@ -95,6 +95,7 @@ Public Class ProjectorTests
                 s.Dispose()
             Next
         Finally
+            Environment.SetEnvironmentVariable("PELVINEX_SEARCH_HOSTS", Nothing)
             p.Kill()
         End Try
     End Sub
