@@ -108,14 +108,16 @@ Public Class HostTests
     End Sub
 
     <Fact>
-    Public Sub RemoteKey_ReachesTheProjector()
-        WithHost("--power on", Sub(frm)
-                                   Dim key As RgnButton = frm.FrmManeger.RemoteFrm.Controls.OfType(Of RgnButton)().First(Function(b) CInt(b.Tag) = 13)
-                                   GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(key, {EventArgs.Empty})
-                                   Host.Idle(frm, 500)
-                                   Dim last() As Byte = Pj(PORT, &HE, &H20, 0, 0, 0)
-                                   Assert.Equal(CInt(New RemoteButtonSettings().Profile(13).RemoteCodeNormal), last(5) + last(6) * 256)
-                               End Sub)
+    Public Sub RemoteKey_PowerOnButton_ReachesTheProjector()
+        WithHost("", Sub(frm)
+                         Dim idx As Integer = RemoteButtonSettings.REMOTE_BUTTON_POWER_ON
+                         Dim key As RgnButton = frm.FrmManeger.RemoteFrm.Controls.OfType(Of RgnButton)().First(Function(b) CInt(b.Tag) = idx)
+                         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(key, {EventArgs.Empty})
+                         Host.Idle(frm, 500)
+                         Dim last() As Byte = Pj(PORT, &HE, &H20, 0, 0, 0)
+                         Assert.Equal(CInt(New RemoteButtonSettings().Profile(idx).RemoteCodeNormal), last(5) + last(6) * 256)
+                         Assert.InRange(CInt(Status()(6)), 2, 4)
+                     End Sub)
     End Sub
 
     <Fact>

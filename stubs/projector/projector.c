@@ -107,6 +107,8 @@ static int handle(const u8 *q, int n, u8 *o) {
         if (n != 2) break;
         key = p[0] | p[1] << 8;
         printf("remote key 0x%04X\n", key); fflush(stdout);
+        /* the remote's power keys: 2 on (from standby), 3 off (while running) */
+        if ((key == 2 && !pwr && st != 5) || (key == 3 && st == 4)) { pwr = key == 2; t0 = now(); pic = snd = osd = frz = 0; }
         return reply(o, q, p, 2);
     case 0x0186: /* logo transfer cancel */
         upd = auth = 0;
