@@ -28,4 +28,47 @@ Public Class StartTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Gives the program a command line as its start does (Run hands it to My.Application, one per
+    ''' thread): call it on the UI thread.
+    ''' </summary>
+    Private Shared Sub CommandLine(ByVal ParamArray args() As String)
+        GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+            .SetValue(VirtualRemoteTool.My.MyProject.Application, New ObjectModel.ReadOnlyCollection(Of String)(args), Nothing)
+    End Sub
+
+    <Fact>
+    Public Sub CommandLine_DemoRunsWithoutProjector_CommLogWritten()
+        Try
+            Host.Run(Sub()
+                         CommandLine("/ASSIST", "/COMMLOG", "")
+                         ' Nothing listens on this port: only the demo connects.
+                         Host.LanSettings()
+                         Host.Setting("DeviceSetting", "LanPort", "7148")
+                         Dim frm As MainControlForm = Host.Start()
+                         Assert.True(frm.IsDemo)
+                         Assert.True(frm.AppCtlInf.GetCurrentPjInfo.IsConnected)
+                         Host.Click(frm, frm.mnuPowerOn)
+                         Assert.True(frm.AppCtlInf.GetCurrentPjInfo.IsPowerOn)
+                         Assert.Empty(Host.Messages)
+                         Assert.True(File.Exists(Path.Combine(Host.SettingsDir, "CommLog.txt")))
+                         Host.Quit(frm)
+                     End Sub)
+        Finally
+            Host.Run(Sub() CommandLine())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ParsePath_ByParseType()
+        Host.Run(Sub()
+                     Using f As New LogoForm()
+                         Assert.Equal("b.png", f.ParsePath("/tmp/a/b.png", ParseType.NAME))
+                         Assert.Equal("/tmp/a", f.ParsePath("/tmp/a/b.png", ParseType.DIR))
+                         Assert.Equal("png", f.ParsePath("/tmp/a/b.png", ParseType.EXT))
+                         Assert.Equal("", f.ParsePath("/tmp/a/b", ParseType.EXT))
+                     End Using
+                 End Sub)
+    End Sub
+
 End Class
