@@ -19,7 +19,7 @@ fi
 # The runner sits beside the tests: under Mono the program finds its files (Profile.ini) in the runner's folder.
 cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* "$OUT"/
 RUNNER=xunit.console.exe
-(cd "$OUT" && mono --debug "$RUNNER" Tests.dll -noshadow -parallel none -xml result.xml)
+(cd "$OUT" && mono --debug "$RUNNER" Tests.dll -noshadow -appdomains denied -parallel none -xml result.xml)
 [ -n "${XVFB:-}" ] && kill $XVFB 2>/dev/null
 
 python3 - "$OUT/result.xml" <<'PY'

@@ -146,6 +146,17 @@ Public Class HostTests
     End Sub
 
     <Fact>
+    Public Sub HelpAndAbout_OpenWithTheProfileVersion()
+        WithHost("", Sub(frm)
+                         Host.Click(frm, frm.mnuHlpHelp)
+                         Assert.Empty(Host.Messages)
+                         Host.Click(frm, frm.mnuHlpAbout)
+                         Assert.True(frm.FrmManeger.AboutFrm.Visible)
+                         Assert.Equal("1.0.0", frm.FrmManeger.AboutFrm.Controls.Find("lblProfileVer", True)(0).Text)
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub LanSettings_OkReconnectsToTheNewAddress_AndSettingsSurviveARestart()
         Dim other As Process = Projector(7144, "--model-name PNX-OTHER")
         Try
