@@ -10,10 +10,11 @@ OUT=tests/bin/Release/net48
 [ -f "$OUT/Tests.dll" ] || { echo "0 passed, 1 failed"; exit 1; }
 
 if [ -z "${DISPLAY:-}" ]; then
-  Xvfb :97 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &
+  n=97; while [ -e /tmp/.X$n-lock ]; do n=$((n + 1)); done
+  Xvfb :$n -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &
   XVFB=$!
-  export DISPLAY=:97
-  for i in $(seq 50); do [ -S /tmp/.X11-unix/X97 ] && break; sleep 0.1; done
+  export DISPLAY=:$n
+  for i in $(seq 50); do [ -S /tmp/.X11-unix/X$n ] && break; sleep 0.1; done
 fi
 
 # The runner sits beside the tests: under Mono the program finds its files (Profile.ini) in the runner's folder.

@@ -8,10 +8,11 @@ OUT=001_VirtualRemoteTool/src/bin/Release/net48
 [ -f "$OUT/VirtualRemoteTool.exe" ] || dotnet build -c Release 001_VirtualRemoteTool/src/VirtualRemoteTool.vbproj >/dev/null
 export MONO_IOMAP=all
 if [ -z "${DISPLAY:-}" ]; then
-  Xvfb :99 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &
+  n=99; while [ -e /tmp/.X$n-lock ]; do n=$((n + 1)); done
+  Xvfb :$n -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &
   XVFB=$!
-  export DISPLAY=:99
-  for i in $(seq 50); do [ -S /tmp/.X11-unix/X99 ] && break; sleep 0.1; done
+  export DISPLAY=:$n
+  for i in $(seq 50); do [ -S /tmp/.X11-unix/X$n ] && break; sleep 0.1; done
 fi
 "$OUT/projector" ${PROJECTOR_ARGS:-} &
 PJ=$!
