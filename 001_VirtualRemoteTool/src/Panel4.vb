@@ -56,22 +56,8 @@ Public Class Panel4
                 picProcedureImage.Visible = True
                 WzdFrmAllowNext = True
 
-            ElseIf WzdCtl.CommResult = WizardControlInfo.WizardCondition.ErrStandby Or _
-                   WzdCtl.CommResult = WizardControlInfo.WizardCondition.ErrCooling Then
-                ' The projector is no longer on; only a restart from the first step helps.
-                lblInfo.Text = ResAccess.GetString("StepMsgNotPowerSupply")
-                Me.lblInfoCaseADetail.Text = ResAccess.GetString("StepMsgRestart")
-                lblInfoNextCtl.Text = ResAccess.GetString("StepMsgClickRestart")
-                picProcedureImage.Visible = False
-                WzdFrmAllowNext = False
-
             Else
-                ' Any other result is a communication error, shown as in Panel3.
-                lblInfo.Text = ResAccess.GetString("StepMsgNotConnection")
-                Me.lblInfoCaseADetail.Text = ResAccess.GetString("StepMsgAgainConfirmCable")
-                lblInfoNextCtl.Text = ResAccess.GetString("StepMsgClickRestart")
-                picProcedureImage.Visible = False
-                WzdFrmAllowNext = False
+                ShowPowerOrConnectionError(WzdCtl)
             End If
 
             WzdFrmAllowFirstStep = True

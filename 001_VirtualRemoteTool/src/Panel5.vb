@@ -51,20 +51,8 @@ Public Class Panel5
                 picProcedureImage.Visible = True
                 WzdFrmAllowNext = True
 
-            ElseIf WzdCtl.CommResult = WizardControlInfo.WizardCondition.ErrStandby Or _
-                   WzdCtl.CommResult = WizardControlInfo.WizardCondition.ErrCooling Then
-                lblInfo.Text = ResAccess.GetString("StepMsgNotPowerSupply")
-                Me.lblInfoCaseADetail.Text = ResAccess.GetString("StepMsgRestart")
-                lblInfoNextCtl.Text = ResAccess.GetString("StepMsgClickRestart")
-                picProcedureImage.Visible = False
-                WzdFrmAllowNext = False
-
             Else
-                lblInfo.Text = ResAccess.GetString("StepMsgNotConnection")
-                Me.lblInfoCaseADetail.Text = ResAccess.GetString("StepMsgAgainConfirmCable")
-                lblInfoNextCtl.Text = ResAccess.GetString("StepMsgClickRestart")
-                picProcedureImage.Visible = False
-                WzdFrmAllowNext = False
+                ShowPowerOrConnectionError(WzdCtl)
             End If
 
             WzdFrmAllowFirstStep = True

@@ -58,20 +58,8 @@ Public Class Panel6
                 picProcedureImage.Visible = False
                 WzdFrmAllowNext = True
 
-            ElseIf WzdCtl.CommResult = WizardControlInfo.WizardCondition.ErrStandby Or _
-                   WzdCtl.CommResult = WizardControlInfo.WizardCondition.ErrCooling Then
-                lblInfo.Text = ResAccess.GetString("StepMsgNotPowerSupply")
-                Me.lblInfoCaseADetail.Text = ResAccess.GetString("StepMsgRestart")
-                lblInfoNextCtl.Text = ResAccess.GetString("StepMsgClickRestart")
-                picProcedureImage.Visible = False
-                WzdFrmAllowNext = False
-
             Else
-                lblInfo.Text = ResAccess.GetString("StepMsgNotConnection")
-                Me.lblInfoCaseADetail.Text = ResAccess.GetString("StepMsgAgainConfirmCable")
-                lblInfoNextCtl.Text = ResAccess.GetString("StepMsgClickRestart")
-                picProcedureImage.Visible = False
-                WzdFrmAllowNext = False
+                ShowPowerOrConnectionError(WzdCtl)
             End If
 
             WzdFrmAllowFirstStep = True

@@ -88,4 +88,23 @@ Public Class PanelBase
     Public Overridable Sub ButtonNextClick(ByRef Cancel As Boolean, ByVal WzdCtl As WizardControlInfo, ByVal WzdOpt As AppControlInfo)
     End Sub
 
+    ''' <summary>
+    ''' The result of a step after power-on that failed: the projector is no longer on (standby or
+    ''' cooling), or any other result, a communication error as Panel3 shows it. Only a restart
+    ''' from the first step helps, so Next stays off.
+    ''' </summary>
+    Protected Sub ShowPowerOrConnectionError(ByVal WzdCtl As WizardControlInfo)
+        If WzdCtl.CommResult = WizardControlInfo.WizardCondition.ErrStandby Or _
+           WzdCtl.CommResult = WizardControlInfo.WizardCondition.ErrCooling Then
+            lblInfo.Text = ResAccess.GetString("StepMsgNotPowerSupply")
+            lblInfoCaseADetail.Text = ResAccess.GetString("StepMsgRestart")
+        Else
+            lblInfo.Text = ResAccess.GetString("StepMsgNotConnection")
+            lblInfoCaseADetail.Text = ResAccess.GetString("StepMsgAgainConfirmCable")
+        End If
+        lblInfoNextCtl.Text = ResAccess.GetString("StepMsgClickRestart")
+        picProcedureImage.Visible = False
+        WzdFrmAllowNext = False
+    End Sub
+
 End Class
