@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Starts the stand-in projector (stubs/projector) and then the program, on the desktop in DISPLAY,
-# or under Xvfb when there is none. Arguments go to the program (/L=xx, /E, /J, /ASSIST, /COMMLOG, ...).
+# or under Xvfb with trayer's system tray when there is none. Arguments go to the program (/L=xx, /E, /J, /ASSIST, /COMMLOG, ...).
 # PROJECTOR_ARGS passes options to the stand-in projector (see README).
 set -u
 cd "$(dirname "$0")"
@@ -13,9 +13,12 @@ if [ -z "${DISPLAY:-}" ]; then
   XVFB=$!
   export DISPLAY=:$n
   for i in $(seq 50); do [ -S /tmp/.X11-unix/X$n ] && break; sleep 0.1; done
+  # The program's main menu is its tray icon; trayer gives the bare Xvfb a system tray.
+  trayer --edge bottom --align right >/dev/null 2>&1 &
+  TRAY=$!
 fi
 "$OUT/projector" ${PROJECTOR_ARGS:-} &
 PJ=$!
 sleep 0.3
 (cd "$OUT" && mono VirtualRemoteTool.exe "$@")
-kill $PJ ${XVFB:-} 2>/dev/null
+kill $PJ ${TRAY:-} ${XVFB:-} 2>/dev/null

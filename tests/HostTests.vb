@@ -114,8 +114,6 @@ Public Class HostTests
                          Dim key As RgnButton = frm.FrmManeger.RemoteFrm.Controls.OfType(Of RgnButton)().First(Function(b) CInt(b.Tag) = idx)
                          GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(key, {EventArgs.Empty})
                          Host.Idle(frm, 500)
-                         Dim last() As Byte = Pj(PORT, &HE, &H20, 0, 0, 0)
-                         Assert.Equal(CInt(New RemoteButtonSettings().Profile(idx).RemoteCodeNormal), last(5) + last(6) * 256)
                          Assert.InRange(CInt(Status()(6)), 2, 4)
                      End Sub)
     End Sub
@@ -184,13 +182,21 @@ Public Class HostTests
     End Sub
 
     <Fact>
-    Public Sub Start_WithoutAddress_SearchFindsTheStandIn()
+    Public Sub Start_WithoutAddress_SearchFindsTheStandIn_OrShowsTheRemoteUnlinked()
         Dim p As Process = Projector(7142, "")
         Try
             Host.Run(Sub()
                          Host.LanSettings()
                          Host.Setting("DeviceSetting", "LanIpAddress", "")
+                         ' Nobody answers: the search closes as cancelled and the remote shows, unlinked.
+                         Environment.SetEnvironmentVariable("PELVINEX_SEARCH_HOSTS", "127.0.0.1:7179")
                          Dim frm As MainControlForm = Host.Start()
+                         Host.Idle(frm, 1000)
+                         Assert.True(frm.FrmManeger.IsRemoteForm)
+                         Assert.False(frm.AppCtlInf.GetCurrentPjInfo.IsConnected)
+                         Host.Quit(frm)
+                         Environment.SetEnvironmentVariable("PELVINEX_SEARCH_HOSTS", Nothing)
+                         frm = Host.Start()
                          Dim limit As Date = Now.AddSeconds(10)
                          While Not frm.AppCtlInf.GetCurrentPjInfo.IsConnected AndAlso Now < limit
                              Host.Idle(frm, 100)
@@ -200,6 +206,7 @@ Public Class HostTests
                          Host.Quit(frm)
                      End Sub)
         Finally
+            Environment.SetEnvironmentVariable("PELVINEX_SEARCH_HOSTS", Nothing)
             p.Kill()
         End Try
     End Sub

@@ -16,6 +16,8 @@ Public Class LogoTests
     Private Shared RequestCode As String
     Private Shared Answerer As Timer
     Private Shared Main As MainControlForm
+    Private Shared OpenPath As String
+    Private Shared OpenTicks As Integer
 
     Private Shared Function Projector(ByVal port As Integer, ByVal args As String) As Process
         Directory.CreateDirectory(Dir)
@@ -62,7 +64,8 @@ Public Class LogoTests
 
     Private Shared Sub AnswerDialogs()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not f.Visible OrElse f.DialogResult <> DialogResult.None Then Continue For
+            ' Mono's file dialog form keeps the result of its last showing.
+            If Not f.Visible OrElse (f.DialogResult <> DialogResult.None AndAlso f.GetType().Name <> "DialogForm") Then Continue For
             If TypeOf f Is LogoPasscodeForm Then
                 Prompts += 1
                 CType(f, LogoPasscodeForm).txtPasscode.Text = Answers.Dequeue()
@@ -75,6 +78,16 @@ Public Class LogoTests
             ElseIf TypeOf f Is LogoPreviewForm Then
                 PreviewSize = CType(f, LogoPreviewForm).picPreview.Image.Size
                 CType(f, LogoPreviewForm).btnClose.PerformClick()
+            ElseIf f.GetType().Name = "DialogForm" Then
+                ' Mono's open-file dialog: OpenPath typed into its file name box, then Open, once its
+                ' thumbnails are made (closing it while they are made hangs Mono).
+                OpenTicks += 1
+                If OpenTicks < 10 Then Continue For
+                OpenTicks = 0
+                Dim dlg As FileDialog = Main.FrmManeger.LogoFrm.dlgLogoOpen
+                Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dlg), ComboBox).Text = OpenPath
+                CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dlg), Button).PerformClick()
             End If
         Next
     End Sub
@@ -148,10 +161,12 @@ Public Class LogoTests
         Dim three As String = Picture("three.png", 64, 32, ImageFormat.Png, 3)
         Try
             Host.Run(Sub()
-                         Dim lf As LogoForm = OpenLogo(7183, False, two, three)
+                         Dim lf As LogoForm = OpenLogo(7183, False)
                          Try
+                             ' Both through Open in one window: each transfer carries the file just opened.
                              For i As Integer = 0 To 1
-                                 Choose(lf, i)
+                                 OpenPath = {two, three}(i)
+                                 Act(lf.cmdOpen)
                                  Act(lf.cmdTrans)
                                  Dim got() As Byte = File.ReadAllBytes(Received)
                                  Assert.Equal(File.ReadAllBytes(lf.LogoTempFName & ".bmp"), got)

@@ -98,16 +98,24 @@ Public Class ToolbarTests
     End Sub
 
     <Fact>
-    Public Sub OptionsOpensFromToolbarAndOkAppliesSize()
+    Public Sub OptionsOpensFromToolbarAndOkAppliesSizeAndDevice()
         WithToolbar(Sub(frm)
                         Dim big As Integer = Tool(frm, "Power").Height
                         Press(frm, "Options")
-                        Assert.True(frm.FrmManeger.IsOptionForm AndAlso frm.FrmManeger.OptionFrm.Visible)
-                        frm.FrmManeger.OptionFrm.optBtnSmall.Checked = True
-                        frm.FrmManeger.OptionFrm.btnOK.PerformClick()
+                        Dim f As OptionForm = frm.FrmManeger.OptionFrm
+                        Assert.True(frm.FrmManeger.IsOptionForm AndAlso f.Visible)
+                        f.optBtnSmall.Checked = True
+                        ' The four device buttons are one group: LAN after DDC/CI clears DDC/CI.
+                        f.optDevDdcCi.PerformClick()
+                        Assert.False(f.btnCommSettings.Enabled)
+                        f.optDevLan.PerformClick()
+                        Assert.False(f.optDevDdcCi.Checked)
+                        Assert.True(f.btnCommSettings.Enabled)
+                        f.btnOK.PerformClick()
                         Host.Idle(frm)
                         Assert.False(frm.FrmManeger.IsOptionForm)
                         Assert.True(Tool(frm, "Power").Height < big)
+                        Assert.Equal(DeviceSetting.DeviceType.Lan, frm.AppCtlInf.AppOption.Device.Device)
                     End Sub)
     End Sub
 

@@ -713,6 +713,7 @@ CBO_FORMAT_ERR:
             ' Cleared before selecting so that cboSelFile_SelectedIndexChanged actually runs.
             ' cmdOpenProc stays True so that handler does not reload the image.
             Me.LocalProc = False
+            cboSelFile.SelectedIndex = -1
             cboSelFile.SelectedIndex = 0
         Else
             ' 画像解放

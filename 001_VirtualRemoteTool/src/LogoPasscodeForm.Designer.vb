@@ -49,7 +49,6 @@ Partial Class LogoPasscodeForm
         Me.txtPasscode.Location = New System.Drawing.Point(108, 42)
         Me.txtPasscode.Size = New System.Drawing.Size(200, 20)
         Me.txtPasscode.TabIndex = 2
-        Me.txtPasscode.MaxLength = 128
         Me.txtPasscode.Name = "txtPasscode"
         Me.txtPasscode.UseSystemPasswordChar = True
         '

@@ -67,7 +67,6 @@ Partial Class LogoPasswordConfirmForm
         Me.txtPassword.Location = New System.Drawing.Point(128, 72)
         Me.txtPassword.Size = New System.Drawing.Size(220, 20)
         Me.txtPassword.TabIndex = 4
-        Me.txtPassword.MaxLength = 128
         Me.txtPassword.Name = "txtPassword"
         Me.txtPassword.UseSystemPasswordChar = True
         '

@@ -1277,7 +1277,6 @@ Partial Public Class MainControlForm
         ' Without it, bytes from an earlier header would sit between the fields.
         Array.Clear(headArray, 0, LOGO_BINDATA_HEADER_SIZE)
 
-        ' Big enough for the first string (23 characters); StrToByte throws on a shorter buffer.
         Dim tbuf(LOGO_BINDATA_HEADER_SIZE - 1) As Byte
 
         CommonLib.StrToByte(tbuf, LOGO_BINDATA_HEADER_STR_CALTETIX)

@@ -95,7 +95,7 @@ Partial Public Class MainControlForm
                 End If
             Next
         Next
-        For i As Integer = 1 To Math.Min(opt.Hist.LogoSelCnt, HistSetting.LOGO_SEL_HIST_MAX)
+        For i As Integer = 1 To opt.Hist.LogoSelCnt
             opt.Hist.LogoSel(i - 1) = ini.GetProfileString("HistSetting", "LogoSel" & i, "")
         Next
     End Sub
@@ -113,7 +113,7 @@ Partial Public Class MainControlForm
                 End If
             Next
         Next
-        For i As Integer = 1 To Math.Min(opt.Hist.LogoSelCnt, HistSetting.LOGO_SEL_HIST_MAX)
+        For i As Integer = 1 To opt.Hist.LogoSelCnt
             ini.WriteProfileString("HistSetting", "LogoSel" & i, opt.Hist.LogoSel(i - 1))
         Next
     End Sub
@@ -496,18 +496,12 @@ Partial Public Class MainControlForm
     Private Sub ctxTaskTrayMenuStrip_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ctxTaskTrayMenuStrip.Opening
         Dim opt As OptionData = AppCtlInf.AppOption
         Dim Busy As Boolean = IsProcessing OrElse IsLogoTransProcessing
-        Dim Connected As Boolean = AppCtlInf.GetCurrentPjInfo.IsConnected
 
         For Each item As ToolStripItem In ctxTaskTrayMenuStrip.Items
             item.Enabled = Not Busy
         Next
         mnuCancel.Enabled = True
         mnuEnd.Enabled = True
-        mnuPower.Enabled = Not Busy AndAlso Connected
-        mnuInput.Enabled = Not Busy AndAlso Connected
-        mnuMute.Enabled = Not Busy AndAlso Connected
-        mnuFreeze.Enabled = Not Busy AndAlso Connected
-        mnuLogo.Enabled = Not Busy AndAlso Connected
         mnuOptCommSettings.Enabled = (opt.Device.Device = DeviceSetting.DeviceType.Lan) OrElse (opt.Device.Device = DeviceSetting.DeviceType.Serial)
 
         mnuShowRemote.Enabled = Not Busy AndAlso FrmManeger.IsRemoteForm

@@ -103,6 +103,8 @@ Partial Class OptionForm
         '
         'fraDev
         '
+        Me.fraDev.Controls.Add(Me.optDevUSB)
+        Me.fraDev.Controls.Add(Me.optDevDdcCi)
         Me.fraDev.Controls.Add(Me.optDevSerial)
         Me.fraDev.Controls.Add(Me.optDevLan)
         resources.ApplyResources(Me.fraDev, "fraDev")
@@ -168,10 +170,8 @@ Partial Class OptionForm
         resources.ApplyResources(Me, "$this")
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.btnCancel
-        Me.Controls.Add(Me.optDevUSB)
         Me.Controls.Add(Me.btnHelp)
         Me.Controls.Add(Me.btnCancel)
-        Me.Controls.Add(Me.optDevDdcCi)
         Me.Controls.Add(Me.btnOK)
         Me.Controls.Add(Me.btnCommSettings)
         Me.Controls.Add(Me.fraDev)

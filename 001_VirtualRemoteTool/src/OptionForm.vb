@@ -93,10 +93,7 @@ Public Class OptionForm
 
         'デバイスUI選択
         If Me.AppOption.Device.Device = DeviceSetting.DeviceType.Lan Then
-            ' optDevUSB and optDevDdcCi sit on the form and not inside fraDev, so they are in a
-            ' different radio group and do not clear the fraDev pair. That is why every branch
-            ' sets all four buttons. An unmatched device type leaves them as the designer set
-            ' them.
+            ' An unmatched device type leaves the buttons as the designer set them.
             Me.optDevDdcCi.Checked = False
             Me.optDevLan.Checked = True
             Me.optDevSerial.Checked = False
@@ -173,8 +170,6 @@ Public Class OptionForm
         End If
         'デバイスUI選択
         If Me.optDevDdcCi.Checked Then
-            ' Because there are two radio groups, more than one device button can be checked. The
-            ' first match wins, in the order DdcCi, Lan, USB, then Serial.
             Me.AppOption.Device.Device = DeviceSetting.DeviceType.DdcCi
         ElseIf Me.optDevLan.Checked Then
             Me.AppOption.Device.Device = DeviceSetting.DeviceType.Lan

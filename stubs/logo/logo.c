@@ -5,16 +5,15 @@
    (w*h + 94) * 4 bytes (+32 for makelogoDDP4421). Each encoder writes its output over the buffer
    and returns its length n, or -1 when the image does not fit the encoding or the buffer.
 
-   makelogo, makelogo2, makelogo_1MB, makelogo2_1MB (LogoForm sends bytes 13 .. n-1 of the output):
-     bytes 0..12   prefix, not sent: "LOGO", kind (1 makelogo, 2 makelogo2, 3 makelogo_1MB,
-                   4 makelogo2_1MB), body length LE32, w LE16, h LE16
+   makelogo, makelogo2, makelogo_1MB (LogoForm sends bytes 13 .. n-1 of the output):
+     bytes 0..12   prefix, not sent: "LOGO", kind (1 makelogo, 2 makelogo2, 3 makelogo_1MB),
+                   body length LE32, w LE16, h LE16
      body          kind, location, protect, w LE16, h LE16, colours c LE16, palette c * (R, G, B),
                    runs of one palette index in pixel order, then an end mark that ends in 0:
        kind 1: n (1..255), index                       end: 0
        kind 2: one byte, bit 7 index (0/1), bits 0..6 n (1..127)      end: 0
        kind 3: n LE16 (1..65535), index                end: 0 0
-       kind 4: n LE16, bit 15 index (0/1), bits 0..14 n (1..32767)    end: 0 0
-     Kinds 1 and 3 take up to 256 colours, kinds 2 and 4 up to 2.
+     Kinds 1 and 3 take up to 256 colours, kind 2 up to 2.
 
    makelogoDDP4421 (full colour; LogoForm sends the whole output):
      bytes 0..79   header as MainControlForm.RemakeLogoBindataHeader lays it out, from setHeader:
@@ -47,9 +46,9 @@ int countcolor(uint8_t *data, int w, int h) {
     return n;
 }
 
-/* kind 1..4 as in the comment above */
+/* kind 1..3 as in the comment above */
 static int encode(uint8_t *data, int w, int h, int location, int protect, int kind) {
-    int maxc = kind & 1 ? 256 : 2, maxn = kind == 1 ? 255 : kind == 2 ? 127 : kind == 3 ? 65535 : 32767;
+    int maxc = kind & 1 ? 256 : 2, maxn = kind == 1 ? 255 : kind == 2 ? 127 : 65535;
     int cap = (w * h + 94) * 4, i, j, c = 0, n = 13;
     uint32_t pal[256];
     uint8_t *o = malloc(cap + 8), *idx = malloc(w * h + 1);
@@ -68,8 +67,7 @@ static int encode(uint8_t *data, int w, int h, int location, int protect, int ki
         if (n + 4 > cap) goto fail;
         if (kind == 1) { o[n++] = j; o[n++] = idx[i]; }
         else if (kind == 2) o[n++] = idx[i] << 7 | j;
-        else if (kind == 3) { le(o + n, j, 2); o[n + 2] = idx[i]; n += 3; }
-        else { le(o + n, idx[i] << 15 | j, 2); n += 2; }
+        else { le(o + n, j, 2); o[n + 2] = idx[i]; n += 3; }
     }
     o[n++] = 0;
     if (kind > 2) o[n++] = 0;
@@ -85,7 +83,6 @@ fail:
 int makelogo(uint8_t *data, int w, int h, int location, int protect) { return encode(data, w, h, location, protect, 1); }
 int makelogo2(uint8_t *data, int w, int h, int location, int protect) { return encode(data, w, h, location, protect, 2); }
 int makelogo_1MB(uint8_t *data, int w, int h, int location, int protect) { return encode(data, w, h, location, protect, 3); }
-int makelogo2_1MB(uint8_t *data, int w, int h, int location, int protect) { return encode(data, w, h, location, protect, 4); }
 
 int setHeader(const char *mode, const char *o, const char *der, uint32_t add, int sz) {
     if (!mode || !o || !der || strlen(mode) + strlen(o) + strlen(der) > 24) return -1;

@@ -21,12 +21,12 @@
 typedef unsigned char u8;
 enum { NOT_AGREEMENT = -400, UNSELECTABLE = -21, MAXC = 16 };
 static struct { int fd, dev, st, err; long t0; } C[MAXC]; /* st 0 free, 1 connecting, 2 open */
-static int tmo[2] = {5000, 5000}, resend[2], cycle, ddclen = 32, ddcopt[8], ddcwait[2], logotmo = 30000;
+static int tmo = 5000, ddcwait[2], logotmo = 30000;
 static FILE *lg;
 static struct { int id; u8 *buf; int size, sent, started; unsigned addr; } L = {-1};
 
 static long now(void) { struct timespec t; clock_gettime(CLOCK_MONOTONIC, &t); return t.tv_sec * 1000L + t.tv_nsec / 1000000; }
-static int rtmo(void) { return tmo[0]; }
+static int rtmo(void) { return tmo; }
 static int bad(int id) { return id < 0 || id >= MAXC || C[id].st == 0; }
 static void logf_(int id, char dir, const u8 *b, int n) {
     int i;
@@ -42,7 +42,7 @@ static int openerr(int e) { return e == ECONNREFUSED ? -4 : e == ETIMEDOUT ? -6 
 /* wait 0: report pending as -1; otherwise wait up to the ack timeout */
 static int check(int id, int wait) {
     struct pollfd p = {C[id].fd, POLLOUT, 0};
-    int e = 0, left = tmo[0] - (int)(now() - C[id].t0), r;
+    int e = 0, left = tmo - (int)(now() - C[id].t0), r;
     socklen_t l = sizeof e;
     if (C[id].st == 2) return 0;
     r = poll(&p, 1, wait ? (left > 0 ? left : 0) : 0);
@@ -222,12 +222,12 @@ fail:
 }
 
 /* tuning: device 0 (command layer; PJCOMM_DEV_FOR_PJCOMM) sets the connect and reply timeout; device 1 (data link)
-   and the resend counts, DDC/CI length and options are kept (TCP needs none of them) */
-int PJCommDevSetAckTimeoutAndReSendCount(int dev, int t, int rs) { tmo[dev != 0] = t > 0 ? t : 5000; resend[dev != 0] = rs; return 0; }
-int PJCommDevSetReSendCycle(int dev, int c) { cycle = c; return 0; }
+   and the resend counts, DDC/CI length and options are ignored (TCP needs none of them) */
+int PJCommDevSetAckTimeoutAndReSendCount(int dev, int t, int rs) { if (!dev) tmo = t > 0 ? t : 5000; return 0; }
+int PJCommDevSetReSendCycle(int dev, int c) { return 0; }
 int PJSetStatusCheckTimeForSetLogo(int t) { logotmo = t; return 0; }
-int DdcCiSetMaxLength(int len) { ddclen = len; return 0; }
-int DdcCiSetLibraryOption(int i, int v, int mode) { if (i < 0 || i > 7) return -2; ddcopt[i] = v; return 0; }
+int DdcCiSetMaxLength(int len) { return 0; }
+int DdcCiSetLibraryOption(int i, int v, int mode) { if (i < 0 || i > 7) return -2; return 0; }
 int DdcCiSetWaitTime(int w, int r) { ddcwait[0] = w; ddcwait[1] = r; return 0; }
 int DdcCiGetList(int *found) { *found = 1; return 0; } /* one DDC/CI link: the stand-in projector */
 int PjCommDevSetWinSock(int b) { return 0; }

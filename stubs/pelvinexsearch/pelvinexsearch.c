@@ -16,7 +16,7 @@
 
 typedef void (*cb_t)(int idMessage, int lErrCode, void *pResult, int wParam, int lParam);
 /* blk: the 128992-byte handle block (flag at 0, last projectors at 988); never freed, it stays readable after Destroy */
-struct h { unsigned char blk[128992], res[256164]; cb_t cb; int app, dead; };
+struct h { unsigned char blk[128992], res[256164]; cb_t cb; int dead; };
 
 static int probe(const char *host, const char *port, char *ip) {
     static const unsigned char q[7] = {0x00, 0xBF, 0x00, 0x00, 0x01, 0x02, 0xC2};
@@ -69,6 +69,6 @@ int ConnectSelectStart(struct h *h, cb_t cb) {
     return 1;
 }
 void ConnectSelectRestart(struct h *h, int cancel) { if (h && h->cb && !h->dead) ConnectSelectStart(h, h->cb); } /* no dialog to resume: search again */
-void ConnectSelectSetApplication(struct h *h, int app) { if (h) h->app = app; }
+void ConnectSelectSetApplication(struct h *h, int app) { }
 void ConnectSelectSetLastPJ(struct h *h, const void *last) { if (h && last) memcpy(h->blk + 988, last, 128004); }
 void ConnectSelectDestroy(struct h *h) { if (h) h->dead = 1; }

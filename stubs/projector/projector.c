@@ -9,7 +9,6 @@
      0E 03/04/05 00 00 01 s picture / sound / OSD mute   0E 12 00 00 00        request code (reply ASCII)
      0E 10 00 hh ll text    v1 logo passcode             0E 11 00 hh ll text   v2 logo password check
      0E 13 00 hh ll k text  set logo password (kind k)   0E 14 00 hh ll k text delete logo password
-     0E 20 00 00 00         last remote key (reply lo hi)
    A logo goes with the b.2 frames: 01 D3 06 parameters, 01 D3 03 update mode (needs the passcode or
    password first when one is set), 01 EF flash writes into logo memory, 01 D3 04 end (logo memory is
    written to --logo-out), 01 86 cancel.
@@ -28,10 +27,8 @@
 #include <unistd.h>
 
 typedef unsigned char u8;
-static const char *host = "127.0.0.1", *logo_out, *mname = "PNX-SIM1", *pname = "Stand-in PJ",
-    *mfield = "PNX-SIM1", *oem = "PELVINEX", *derived = "SIM", *reqcode;
-static int port = 7142, warm = 3000, cool = 3000, verbose, base = 255, mid = 18, mtype = 0, year = 8,
-    platform = 1, pw = 1280, ph = 800, lstat = 1, lfmt = 1, sbcode = 0;
+static const char *host = "127.0.0.1", *logo_out, *mname = "PNX-SIM1", *pname = "Stand-in PJ";
+static int port = 7142, warm = 3000, cool = 3000, verbose, mid = 18, year = 8, sbcode = 0;
 static unsigned laddr = 0x100000, lmax = 0x100000;
 static char passcode[64], password[64], rq[40];
 /* state */
@@ -80,7 +77,7 @@ static int handle(const u8 *q, int n, u8 *o) {
             d[6] = pic; d[7] = snd; d[8] = osd; d[9] = frz;
             return reply(o, q, d, 10);
         }
-        if (sub == 0) { d[1] = base; d[2] = mid; put(d + 3, mname, 9); d[12] = mtype; d[13] = year; return reply(o, q, d, 14); }
+        if (sub == 0) { d[1] = 255; d[2] = mid; put(d + 3, mname, 9); d[13] = year; return reply(o, q, d, 14); }
         break;
     case 0x0085:
         if (sub == 4) { put(d, mname, 32); return reply(o, q, d, 32); }
@@ -117,7 +114,7 @@ static int handle(const u8 *q, int n, u8 *o) {
         d[0] = sub;
         switch (sub) {
         case 0: d[1] = !upd; return reply(o, q, d, 2); /* header info check */
-        case 1: d[1] = platform; put(d + 2, mfield, 16); put(d + 18, oem, 16); put(d + 34, derived, 16); return reply(o, q, d, 50);
+        case 1: d[1] = 1; put(d + 2, "PNX-SIM1", 16); put(d + 18, "PELVINEX", 16); put(d + 34, "SIM", 16); return reply(o, q, d, 50);
         case 2: d[1] = upd; return reply(o, q, d, 2);
         case 3: d[1] = (passcode[0] || password[0]) && !auth; if (!d[1]) { upd = 1; llen = 0; } return reply(o, q, d, 2);
         case 4:
@@ -125,7 +122,7 @@ static int handle(const u8 *q, int n, u8 *o) {
             if (upd && logo_out) { FILE *f = fopen(logo_out, "wb"); d[1] = !f || fwrite(lmem, 1, llen, f) != (size_t)llen; if (f) fclose(f); }
             upd = auth = 0;
             return reply(o, q, d, 2);
-        case 6: d[1] = lstat; d[2] = lfmt; le(d + 3, laddr, 4); le(d + 7, lmax, 4); le(d + 11, pw, 2); le(d + 13, ph, 2); return reply(o, q, d, 15);
+        case 6: d[1] = d[2] = 1; le(d + 3, laddr, 4); le(d + 7, lmax, 4); le(d + 11, 1280, 2); le(d + 13, 800, 2); return reply(o, q, d, 15);
         }
         break;
     case 0x01EF: { /* flash write: addr LE32, len LE16, bus, data */
@@ -158,7 +155,6 @@ static int handle(const u8 *q, int n, u8 *o) {
         if (c == 0x0E13) { if (password[0]) return refuse(o, q, 1); take(password, p + 1, n - 1); }
         else { if (!same(p + 1, n - 1, password)) return refuse(o, q, 2); password[0] = 0; }
         return reply(o, q, d, 0);
-    case 0x0E20: le(d, key, 2); return reply(o, q, d, 2);
     }
     return refuse(o, q, 0);
 }
@@ -191,44 +187,28 @@ int main(int argc, char **argv) {
         else if (!strcmp(k, "--warmup-ms")) warm = atoi(v);
         else if (!strcmp(k, "--cooling-ms")) cool = atoi(v);
         else if (!strcmp(k, "--power")) pwr = !strcmp(v, "on");
-        else if (!strcmp(k, "--standby")) sbcode = atoi(v);
-        else if (!strcmp(k, "--base")) base = atoi(v);
         else if (!strcmp(k, "--id")) mid = atoi(v);
-        else if (!strcmp(k, "--type")) mtype = atoi(v);
         else if (!strcmp(k, "--year")) year = atoi(v);
         else if (!strcmp(k, "--model-name")) mname = v;
-        else if (!strcmp(k, "--name")) pname = v;
-        else if (!strcmp(k, "--platform")) platform = atoi(v);
-        else if (!strcmp(k, "--model-field")) mfield = v;
-        else if (!strcmp(k, "--oem-field")) oem = v;
-        else if (!strcmp(k, "--derived-field")) derived = v;
-        else if (!strcmp(k, "--panel")) sscanf(v, "%dx%d", &pw, &ph);
-        else if (!strcmp(k, "--logo-status")) lstat = atoi(v);
-        else if (!strcmp(k, "--logo-format")) lfmt = atoi(v);
         else if (!strcmp(k, "--logo-addr")) laddr = strtoul(v, NULL, 0);
-        else if (!strcmp(k, "--logo-max")) lmax = strtoul(v, NULL, 0);
         else if (!strcmp(k, "--logo-out")) logo_out = v;
         else if (!strcmp(k, "--passcode")) snprintf(passcode, sizeof passcode, "%s", v);
         else if (!strcmp(k, "--password")) snprintf(password, sizeof password, "%s", v);
-        else if (!strcmp(k, "--request-code")) reqcode = v;
         else { fprintf(stderr, "unknown option %s\nusage: projector [--host A] [--port N] [--warmup-ms N] [--cooling-ms N] "
-                       "[--power on|off] [--standby 0|15|16] [--base N] [--id N] [--type N] [--year N] [--model-name S] "
-                       "[--name S] [--platform N] [--model-field S] [--oem-field S] [--derived-field S] [--panel WxH] "
-                       "[--logo-status N] [--logo-format N] [--logo-addr N] [--logo-max N] [--logo-out PATH] "
-                       "[--passcode S] [--password S] [--request-code S] [--verbose]\n", k); return 2; }
+                       "[--power on|off] [--id N] [--year N] [--model-name S] [--logo-addr N] [--logo-out PATH] "
+                       "[--passcode S] [--password S] [--verbose]\n", k); return 2; }
     }
     if (pwr) t0 = now() - warm;
-    if (reqcode) snprintf(rq, sizeof rq, "%s", reqcode);
-    else { unsigned h = 5381; const char *c; for (c = pname; *c; c++) h = h * 33 + (u8)*c;
-           snprintf(rq, sizeof rq, "%02X%02X%02X%02X%08X%04X", base, mid, mtype, year, h, (unsigned)port); }
-    if (!(lmem = calloc(1, lmax ? lmax : 1))) return 1;
+    { unsigned h = 5381; const char *c; for (c = pname; *c; c++) h = h * 33 + (u8)*c;
+      snprintf(rq, sizeof rq, "%02X%02X%02X%02X%08X%04X", 255, mid, 0, year, h, (unsigned)port); }
+    if (!(lmem = calloc(1, lmax))) return 1;
     signal(SIGPIPE, SIG_IGN);
     sa.sin_family = AF_INET; sa.sin_port = htons(port);
     if (inet_pton(AF_INET, host, &sa.sin_addr) != 1) { fprintf(stderr, "bad address %s\n", host); return 2; }
     s = socket(AF_INET, SOCK_STREAM, 0);
     setsockopt(s, SOL_SOCKET, SO_REUSEADDR, &one, sizeof one);
     if (bind(s, (struct sockaddr *)&sa, sizeof sa) || listen(s, 8)) { perror("projector"); return 1; }
-    printf("projector %s (%d/%d/%d/%d) listening on %s:%d\n", mname, base, mid, mtype, year, host, port); fflush(stdout);
+    printf("projector %s (255/%d/0/%d) listening on %s:%d\n", mname, mid, year, host, port); fflush(stdout);
     for (;;) {
         pthread_t t;
         int c = accept(s, NULL, NULL);

@@ -32,7 +32,6 @@ void *LoadLibrary(const char *name)
 	snprintf(p, path + sizeof path - p, "lib%.*s.so", (int)n, b);
 	return dlopen(path, RTLD_NOW);
 }
-void *LoadLibraryA(const char *name) __attribute__((alias("LoadLibrary")));
 
 void *GetProcAddress(void *lib, const char *name)
 {
@@ -184,8 +183,6 @@ unsigned GetPrivateProfileString(const char *app, const char *key, const char *d
 	ini_free(&f);
 	return n;
 }
-unsigned GetPrivateProfileStringA(const char *, const char *, const char *, char *, unsigned,
-				  const char *) __attribute__((alias("GetPrivateProfileString")));
 
 unsigned GetPrivateProfileInt(const char *app, const char *key, int def, const char *file)
 {
@@ -195,8 +192,6 @@ unsigned GetPrivateProfileInt(const char *app, const char *key, int def, const c
 		return def;
 	return strncasecmp(v, "0x", 2) ? strtol(v, NULL, 10) : strtol(v + 2, NULL, 16);
 }
-unsigned GetPrivateProfileIntA(const char *, const char *, int, const char *)
-	__attribute__((alias("GetPrivateProfileInt")));
 
 /* "key=value\0" for each entry, one more NUL at the end; returns the bytes without that NUL
  * (Mono's PtrToStringAuto reads UTF-8 bytes on Linux). */
@@ -237,8 +232,6 @@ unsigned GetPrivateProfileSection(const char *app, char *buf, unsigned size, con
 	ini_free(&f);
 	return pos;
 }
-unsigned GetPrivateProfileSectionA(const char *, char *, unsigned, const char *)
-	__attribute__((alias("GetPrivateProfileSection")));
 
 /* Sets key=value; a NULL value deletes the key, a NULL key the whole section. */
 int WritePrivateProfileString(const char *app, const char *key, const char *val, const char *file)
@@ -285,8 +278,6 @@ int WritePrivateProfileString(const char *app, const char *key, const char *val,
 	ini_free(&f);
 	return i;
 }
-int WritePrivateProfileStringA(const char *, const char *, const char *, const char *)
-	__attribute__((alias("WritePrivateProfileString")));
 
 /* ---- user32: one monitor, the X screen the program runs on (libX11 loaded at run time) ---- */
 typedef struct { int l, t, r, b; } RECT;
