@@ -61,17 +61,7 @@ Partial Public Class MainControlForm
                     '==================
                     '各画面の表示を一時閉じる
                     '==================
-                    FormAddRemoveHandler(ViewFromValue.Remote, False)
-                    FormAddRemoveHandler(ViewFromValue.Toolbar, False)
-                    FormAddRemoveHandler(ViewFromValue.About, False)
-                    FormAddRemoveHandler(ViewFromValue.CommSetSerial, False)
-                    FormAddRemoveHandler(ViewFromValue.CommSetLan, False)
-                    FormAddRemoveHandler(ViewFromValue.Options, False)
-                    FormAddRemoveHandler(ViewFromValue.EditToolbar, False)
-                    FormAddRemoveHandler(ViewFromValue.Logo, False)
-                    FormAddRemoveHandler(ViewFromValue.LogoPasswordSettings, False)
-
-                    FrmManeger.AllFormDelete()
+                    DeleteAllViews()
 
                     ' Clear both StateTransition bits, because a reconnect starts the settings
                     ' flow over.
@@ -131,17 +121,7 @@ Partial Public Class MainControlForm
                     '==================
                     '各画面の表示を一時閉じる
                     '==================
-                    FormAddRemoveHandler(ViewFromValue.Remote, False)
-                    FormAddRemoveHandler(ViewFromValue.Toolbar, False)
-                    FormAddRemoveHandler(ViewFromValue.About, False)
-                    FormAddRemoveHandler(ViewFromValue.CommSetSerial, False)
-                    FormAddRemoveHandler(ViewFromValue.CommSetLan, False)
-                    FormAddRemoveHandler(ViewFromValue.Options, False)
-                    FormAddRemoveHandler(ViewFromValue.EditToolbar, False)
-                    FormAddRemoveHandler(ViewFromValue.Logo, False)
-                    FormAddRemoveHandler(ViewFromValue.LogoPasswordSettings, False)
-
-                    FrmManeger.AllFormDelete()
+                    DeleteAllViews()
 
                     WizardControl.CurrentStep = WizardControlInfo.CurrentStepVal.Step1
                     WizardControl.CommResult = -1000
@@ -563,17 +543,7 @@ Partial Public Class MainControlForm
                     '==================
                     '各画面の表示を一時閉じる
                     '==================
-                    FormAddRemoveHandler(ViewFromValue.Remote, False)
-                    FormAddRemoveHandler(ViewFromValue.Toolbar, False)
-                    FormAddRemoveHandler(ViewFromValue.About, False)
-                    FormAddRemoveHandler(ViewFromValue.CommSetSerial, False)
-                    FormAddRemoveHandler(ViewFromValue.CommSetLan, False)
-                    FormAddRemoveHandler(ViewFromValue.Options, False)
-                    FormAddRemoveHandler(ViewFromValue.EditToolbar, False)
-                    FormAddRemoveHandler(ViewFromValue.Logo, False)
-                    FormAddRemoveHandler(ViewFromValue.LogoPasswordSettings, False)
-
-                    FrmManeger.AllFormDelete()
+                    DeleteAllViews()
 
                     If (e.UserAction = VRTActionEventArgs.Action.AutoSearchFromCommSettings) Then
                         StateTransition = StateTransition Or 2
