@@ -61,7 +61,17 @@ Partial Public Class MainControlForm
                     '==================
                     '各画面の表示を一時閉じる
                     '==================
-                    DeleteAllViews()
+                    FormAddRemoveHandler(ViewFromValue.Remote, False)
+                    FormAddRemoveHandler(ViewFromValue.Toolbar, False)
+                    FormAddRemoveHandler(ViewFromValue.About, False)
+                    FormAddRemoveHandler(ViewFromValue.CommSetSerial, False)
+                    FormAddRemoveHandler(ViewFromValue.CommSetLan, False)
+                    FormAddRemoveHandler(ViewFromValue.Options, False)
+                    FormAddRemoveHandler(ViewFromValue.EditToolbar, False)
+                    FormAddRemoveHandler(ViewFromValue.Logo, False)
+                    FormAddRemoveHandler(ViewFromValue.LogoPasswordSettings, False)
+
+                    FrmManeger.AllFormDelete()
 
                     ' Clear both StateTransition bits, because a reconnect starts the settings
                     ' flow over.
@@ -121,7 +131,17 @@ Partial Public Class MainControlForm
                     '==================
                     '各画面の表示を一時閉じる
                     '==================
-                    DeleteAllViews()
+                    FormAddRemoveHandler(ViewFromValue.Remote, False)
+                    FormAddRemoveHandler(ViewFromValue.Toolbar, False)
+                    FormAddRemoveHandler(ViewFromValue.About, False)
+                    FormAddRemoveHandler(ViewFromValue.CommSetSerial, False)
+                    FormAddRemoveHandler(ViewFromValue.CommSetLan, False)
+                    FormAddRemoveHandler(ViewFromValue.Options, False)
+                    FormAddRemoveHandler(ViewFromValue.EditToolbar, False)
+                    FormAddRemoveHandler(ViewFromValue.Logo, False)
+                    FormAddRemoveHandler(ViewFromValue.LogoPasswordSettings, False)
+
+                    FrmManeger.AllFormDelete()
 
                     WizardControl.CurrentStep = WizardControlInfo.CurrentStepVal.Step1
                     WizardControl.CommResult = -1000
@@ -543,7 +563,17 @@ Partial Public Class MainControlForm
                     '==================
                     '各画面の表示を一時閉じる
                     '==================
-                    DeleteAllViews()
+                    FormAddRemoveHandler(ViewFromValue.Remote, False)
+                    FormAddRemoveHandler(ViewFromValue.Toolbar, False)
+                    FormAddRemoveHandler(ViewFromValue.About, False)
+                    FormAddRemoveHandler(ViewFromValue.CommSetSerial, False)
+                    FormAddRemoveHandler(ViewFromValue.CommSetLan, False)
+                    FormAddRemoveHandler(ViewFromValue.Options, False)
+                    FormAddRemoveHandler(ViewFromValue.EditToolbar, False)
+                    FormAddRemoveHandler(ViewFromValue.Logo, False)
+                    FormAddRemoveHandler(ViewFromValue.LogoPasswordSettings, False)
+
+                    FrmManeger.AllFormDelete()
 
                     If (e.UserAction = VRTActionEventArgs.Action.AutoSearchFromCommSettings) Then
                         StateTransition = StateTransition Or 2

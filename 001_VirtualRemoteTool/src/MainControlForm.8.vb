@@ -211,22 +211,6 @@ Partial Public Class MainControlForm
     End Sub
 
     ''' <summary>
-    ''' Parts every view's events and deletes all forms (reconnect, search, assist, end).
-    ''' </summary>
-    Private Sub DeleteAllViews()
-        FormAddRemoveHandler(ViewFromValue.Remote, False)
-        FormAddRemoveHandler(ViewFromValue.Toolbar, False)
-        FormAddRemoveHandler(ViewFromValue.About, False)
-        FormAddRemoveHandler(ViewFromValue.CommSetSerial, False)
-        FormAddRemoveHandler(ViewFromValue.CommSetLan, False)
-        FormAddRemoveHandler(ViewFromValue.Options, False)
-        FormAddRemoveHandler(ViewFromValue.EditToolbar, False)
-        FormAddRemoveHandler(ViewFromValue.Logo, False)
-        FormAddRemoveHandler(ViewFromValue.LogoPasswordSettings, False)
-        FrmManeger.AllFormDelete()
-    End Sub
-
-    ''' <summary>
     ''' Joins (add = True) or parts a view's events and the host events it receives.
     ''' </summary>
     Private Sub FormAddRemoveHandler(ByVal view As ViewFromValue, ByVal add As Boolean)
@@ -484,7 +468,16 @@ Partial Public Class MainControlForm
 #Region "End"
     Private Sub AppEnd()
         SaveSettings()
-        DeleteAllViews()
+        FormAddRemoveHandler(ViewFromValue.Remote, False)
+        FormAddRemoveHandler(ViewFromValue.Toolbar, False)
+        FormAddRemoveHandler(ViewFromValue.About, False)
+        FormAddRemoveHandler(ViewFromValue.CommSetSerial, False)
+        FormAddRemoveHandler(ViewFromValue.CommSetLan, False)
+        FormAddRemoveHandler(ViewFromValue.Options, False)
+        FormAddRemoveHandler(ViewFromValue.EditToolbar, False)
+        FormAddRemoveHandler(ViewFromValue.Logo, False)
+        FormAddRemoveHandler(ViewFromValue.LogoPasswordSettings, False)
+        FrmManeger.AllFormDelete()
         funcDeviceClose(True)
         CommSdk.Dispose()
         WSACleanup()
