@@ -74,10 +74,11 @@ Public Class PanelBase
 
     ''' <summary>
     ''' The display output switch key chosen in SettingsForm (Assist.OutputSwitchKey 0..11 = F1..F12),
-    ''' named as that form's list names it, to append to a step text.
+    ''' named as that form's list names it, to append to a step text; "" when none is chosen.
     ''' </summary>
     Protected Function OutputSwitchKeyText(ByVal WzdOpt As AppControlInfo) As String
         Dim Key As Integer = WzdOpt.AppOption.Assist.OutputSwitchKey
+        If Key < 0 Or Key > 11 Then Return ""
         Return " (Fn + " & New ResourceAccess("SettingsForm").GetString("cboOutSwKey.Items" & (Key + 1).ToString()) & ")"
     End Function
 
