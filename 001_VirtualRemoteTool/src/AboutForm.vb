@@ -163,6 +163,7 @@ Public Class AboutForm
         Dim intSecondPeriod As Integer
         Dim strVersionRevNum As String
 
+        If strVer Is Nothing Then strVer = String.Empty
         intLengthOfVersionString2 = strVer.Length
         intFirstPeriod = strVer.IndexOf(".")
         If intFirstPeriod >= 0 Then
