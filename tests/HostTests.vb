@@ -161,6 +161,12 @@ Public Class HostTests
             WithHost("", Sub(frm)
                              Host.Click(frm, frm.mnuOptCommSettings)
                              Dim dlg As Form = frm.FrmManeger.CommSetLanFrm
+                             ' A letter whose code equals an allowed key's (n is Keys.Decimal) is refused like any other.
+                             For Each box As String In {"edtLANIP0", "edtLANPort"}
+                                 Dim key As New KeyPressEventArgs("n"c)
+                                 GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg.Controls.Find(box, True)(0), {key})
+                                 Assert.True(key.Handled)
+                             Next
                              dlg.Controls.Find("edtLANPort", True)(0).Text = "7144"
                              CType(dlg.Controls.Find("btnOK", True)(0), Button).PerformClick()
                              Host.Idle(frm, 500)

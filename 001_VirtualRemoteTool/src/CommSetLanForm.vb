@@ -200,7 +200,7 @@ Public Class CommSetLanForm
         End If
 
         '-- キー入力が有効な場合の処理
-        If IPAddressInputKeyCheck(CType(AscW(e.KeyChar), Keys)) = True Then
+        If ((e.KeyChar >= "0"c) And (e.KeyChar <= "9"c)) Or (e.KeyChar = ChrW(Keys.Back)) Or (e.KeyChar = ChrW(Keys.Return)) Then
             '-- カーソルの移動
             Dim moveTargetIpNumber As Integer = ipnumber
             Dim edt As TextBox = CType(sender, TextBox)
@@ -242,7 +242,7 @@ Public Class CommSetLanForm
     End Sub
     Private Sub edtLANPort_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles edtLANPort.KeyPress
         '-- キー入力が無効な場合の処理
-        If IPAddressInputKeyCheck(CType(AscW(e.KeyChar), Keys)) <> True Then e.Handled = True
+        If Not (((e.KeyChar >= "0"c) And (e.KeyChar <= "9"c)) Or (e.KeyChar = ChrW(Keys.Back)) Or (e.KeyChar = ChrW(Keys.Return))) Then e.Handled = True
     End Sub
     Private Sub edtLANPort_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles edtLANPort.TextChanged
         ' The port box shares the digit-stripping rule of the address boxes.
