@@ -41,7 +41,7 @@ Public Class StartTests
     Public Sub CommandLine_DemoRunsWithoutProjector_CommLogWritten()
         Try
             Host.Run(Sub()
-                         CommandLine("/ASSIST", "/COMMLOG")
+                         CommandLine("/ASSIST", "", "/COMMLOG")
                          ' Nothing listens on this port: only the demo connects.
                          Host.LanSettings()
                          Host.Setting("DeviceSetting", "LanPort", "7148")

@@ -129,7 +129,7 @@ Friend Class CommandLineArguments
                 End If
             End If
             ' 二文字
-            opt = arg.Substring(0, 1)
+            opt = If(arg.Length > 0, arg.Substring(0, 1), "")
             ' The rest must equal one keyword exactly, in any case: "/E" or "-L=EN" give "ENG",
             ' "/J" or "/L=JP" give "JPN", "/ASSIST" sets IsDemo and "/COMMLOG" sets IsCommLog.
             If opt = "-" Or opt = "/" Then
