@@ -72,7 +72,7 @@ Public Class IniFileAccess
 
         Try
             ' get value
-            nptr = System.Runtime.InteropServices.Marshal.AllocHGlobal(32767)
+            nptr = System.Runtime.InteropServices.Marshal.AllocHGlobal(32767 * System.Runtime.InteropServices.Marshal.SystemDefaultCharSize)
             actualValueSize = IniFileAccess.GetPrivateProfileSection(SelectionName, nptr, 32767, IniFilePath)
 
             ' get section values
