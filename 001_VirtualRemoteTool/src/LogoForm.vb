@@ -1508,9 +1508,9 @@ CHKGIF_ERR:
                 Else
 
                     Dim PBox As System.Windows.Forms.PictureBox = New System.Windows.Forms.PictureBox
-                    Dim fs As System.IO.FileStream = New System.IO.FileStream(LogoTempFName & ".bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
-                    PBox.Image = System.Drawing.Image.FromStream(fs)
-                    fs.Close()
+                    Using fs As System.IO.FileStream = New System.IO.FileStream(LogoTempFName & ".bmp", System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                        PBox.Image = System.Drawing.Image.FromStream(fs)
+                    End Using
 
                     Dim x, y As Integer
                     Dim PColor As System.Drawing.Color
@@ -1540,6 +1540,8 @@ CHKGIF_ERR:
                             Marshal.WriteByte(srcData, Width * 4 * y + x * 4 + 3, PColor.A)
                         Next
                     Next
+                    PBox.Image.Dispose()
+                    PBox.Dispose()
 
                     If m_Profile.Func.RunLengthEncodingType = RunLengthEncodingTypeVal.Take1 Then
                         Dim dataSizeFf As Integer
@@ -1552,7 +1554,7 @@ CHKGIF_ERR:
                         dataSizeFf = makelogoDDP4421(srcData, Width, Height)
                         Dim tgt As Byte()
                         ReDim tgt(dataSizeFf - 1)
-                        Marshal.Copy(srcData, tgt, 0, tgt.Length - 1)
+                        Marshal.Copy(srcData, tgt, 0, tgt.Length)
                         IO.File.WriteAllBytes(LogoTempFName & ".bmp", tgt)
                     Else
                         Dim sts As Integer
@@ -1578,15 +1580,16 @@ CHKGIF_ERR:
                         ReDim tgt(sts - 1)
                         ' The encoder output starts with 13 bytes that are dropped, so the file
                         ' holds bytes 13 through sts - 1 of the buffer.
-                        Marshal.Copy(srcData, tgt, 0, tgt.Length - 1)
+                        Marshal.Copy(srcData, tgt, 0, tgt.Length)
 
                         Dim tgt2 As Byte()
                         ReDim tgt2(sts - 1 - 13)
-                        Array.Copy(tgt, 13, tgt2, 0, tgt2.Length - 1)
+                        Array.Copy(tgt, 13, tgt2, 0, tgt2.Length)
 
                         IO.File.WriteAllBytes(LogoTempFName & ".bmp", tgt2)
 
                     End If
+                    Marshal.FreeHGlobal(srcData)
                 End If
 
             End If
