@@ -206,6 +206,10 @@ Public Class LogoPasswordSettingsForm
 
                 ' 動作モードが新規の場合
                 SettingsMode = SettingsModeValue.NewPassword
+            ElseIf SettingsMode = SettingsModeValue.NewPassword Then
+
+                ' 動作モードが編集の場合
+                SettingsMode = SettingsModeValue.EditPassword
             End If
         Else
 
