@@ -29,8 +29,8 @@ Partial Public Class MainControlForm
         End If
 
         ' Exceptions are written to the console. They are rethrown as ApplicationException only
-        ' when m_wsaData is non-zero; otherwise they are swallowed and the flag reset below still
-        ' runs.
+        ' when m_wsaData is non-zero, after the flag is reset; otherwise they are swallowed and the
+        ' flag reset below runs.
         Try
             Select Case e.UserAction
 
@@ -706,6 +706,9 @@ Partial Public Class MainControlForm
             Console.WriteLine(ex.Message)
             Console.WriteLine(ex.StackTrace)
             If (m_wsaData <> IntPtr.Zero) Then
+                If (Not bEventProc) Then
+                    Process = False
+                End If
                 Throw New ApplicationException(ex.Message)
             End If
         End Try
