@@ -654,7 +654,7 @@ Partial Public Class MainControlForm
             End If
         End If
 
-
+        funcDeviceClose(False)
 
         Return result
     End Function
