@@ -271,7 +271,7 @@ Partial Public Class MainControlForm
 
         ' ArrayList型へ変換 
         Dim portList As ArrayList = New ArrayList(ports)
-        Dim num As Integer
+        Dim num As Integer = -1
         Dim devnum As Integer
         Dim devname As String
 
@@ -630,13 +630,13 @@ Partial Public Class MainControlForm
                     ind = Profile.GetProfileIndex2(MdlBase, MdlId, MdlType, MdlYear)
 
                     ' When no profile matches the reported base, the lookup is tried again with
-                    ' base 255. MdlBase becomes 255 only when the retry gives an index above
+                    ' base 255. MdlBase becomes 255 only when the retry gives an index not below
                     ' PJCOM_SUCCESS.
                     If (ind < PJCOM_SUCCESS) AndAlso
                        (MdlBase <> 255) Then
                         ' 他OEM互換機の可能性を追及する
                         ind = Profile.GetProfileIndex2(255, MdlId, MdlType, MdlYear)
-                        If ind > PJCOM_SUCCESS Then
+                        If ind >= PJCOM_SUCCESS Then
                             MdlBase = 255
                         End If
                     End If
@@ -1203,7 +1203,7 @@ Partial Public Class MainControlForm
         Dim ports As String() = System.IO.Ports.SerialPort.GetPortNames()
         Dim portList As ArrayList = New ArrayList(ports)
 
-        Dim devid As Integer
+        Dim devid As Integer = -1
         Dim devname As String
         Dim num As Integer
 
