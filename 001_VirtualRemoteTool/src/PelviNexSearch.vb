@@ -393,8 +393,9 @@ Public Class PelviNexSearch
         End Get
         Set(ByVal Value As Integer)
             ' Setting 0 destroys the native dialog. Any other value is only stored.
-            If Value = 0 Then
+            If Value = 0 AndAlso hConnectPtr <> IntPtr.Zero Then
                 ConnectSelectDestroy(hConnectPtr)
+                hConnectPtr = IntPtr.Zero
             End If
             DialogCallFlg = Value
         End Set
@@ -462,12 +463,14 @@ Public Class PelviNexSearch
                 Case CS_MSG_OKBUTTON
                     m_strIP = PjSearchResultStringGet(m_csResult, GET_MODE_SELECTABLE)
                     ConnectSelectDestroy(hConnectPtr)
+                    hConnectPtr = IntPtr.Zero
                     DialogCallFlg = 0
                     RaiseEvent OnCloseConnect()
                 ' End and Close both count as cancel, and IPArrayList keeps its previous
                 ' value.
                 Case CS_MSG_ENDBUTTON, CS_MSG_CLOSEBUTTON
                     ConnectSelectDestroy(hConnectPtr)
+                    hConnectPtr = IntPtr.Zero
                     DialogCallFlg = 0
                     RaiseEvent OnCloseCancel()
 
@@ -551,8 +554,8 @@ Public Class PelviNexSearch
         '   Ctl32 Create Option Define
         '=========================================================================
         iFlag = START_UP_FLG
-        ' IsShow reports True from here on. Only the OK and cancel callback paths or
-        ' ShowStatus = 0 reset it.
+        ' IsShow reports True from here on unless the create call fails. Otherwise only the
+        ' OK and cancel callback paths, ShowStatus = 0 or Dispose reset it.
         DialogCallFlg = 1
 
         '=========================================================================
@@ -578,6 +581,7 @@ Public Class PelviNexSearch
             hConnectPtr = ConnectSelectCreate(iFlag, parent.Handle, iLangF, Me.m_bytAdaptInfo)
         Catch ex As Exception
             Console.WriteLine(ex.Message)
+            DialogCallFlg = 0
             If (Me.m_bytAdaptInfo <> IntPtr.Zero) Then
                 System.Runtime.InteropServices.Marshal.FreeHGlobal(Me.m_bytAdaptInfo)
             End If
@@ -596,6 +600,7 @@ Public Class PelviNexSearch
             Return CS_STAT_OK
         Else
             Console.WriteLine("ConnectSelectCreate() に失敗しました。")
+            DialogCallFlg = 0
             Return CS_ERR_FATAL
         End If
 
@@ -671,9 +676,14 @@ Public Class PelviNexSearch
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub Dispose(ByVal disposing As Boolean)
-        ' Only the adapter buffer is freed here. The native handle is not destroyed; that
-        ' happens only through the OK and cancel callbacks or ShowStatus = 0.
+        ' The adapter buffer is freed here, and a native handle that is still open is
+        ' destroyed.
         If Not Me.disposed Then
+            If (Me.hConnectPtr <> IntPtr.Zero) Then
+                ConnectSelectDestroy(Me.hConnectPtr)
+                Me.hConnectPtr = IntPtr.Zero
+                DialogCallFlg = 0
+            End If
             If disposing AndAlso Not (Me.component Is Nothing) Then
                 Me.component.Dispose()
             End If
