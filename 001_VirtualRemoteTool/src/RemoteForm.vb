@@ -297,6 +297,14 @@ Public Class RemoteForm
         End If
 
         Dim AppImage As Bitmap
+        Dim OldImages As New List(Of Image)
+        Dim Idx As Integer
+        For Idx = 9 To 12
+            OldImages.Add(BitmapButtons(Idx).Image)
+            If ButtonSettings.Profile(Idx).ResFocusedImage <> Nothing Then
+                OldImages.Add(BitmapButtons(Idx).FocusedOrHoverImage)
+            End If
+        Next
 
         If ActiveF Then
             BitmapButtons(9).Image = CType(ResMan.GetObject(ButtonSettings.Profile(9).ResNormalImage), Bitmap)
@@ -316,7 +324,9 @@ Public Class RemoteForm
                 BitmapButtons(12).FocusedOrHoverImage = CType(ResMan.GetObject(ButtonSettings.Profile(12).ResFocusedImage), Bitmap)
             End If
 
-            AppImage = New Bitmap(CType(ResMan.GetObject("ConnectedAreaActive"), Bitmap))
+            Using ResImage As Bitmap = CType(ResMan.GetObject("ConnectedAreaActive"), Bitmap)
+                AppImage = New Bitmap(ResImage)
+            End Using
         Else
             BitmapButtons(9).Image = CType(ResMan.GetObject("SelUpNoActive"), Bitmap)
             BitmapButtons(10).Image = CType(ResMan.GetObject("SelLeftNoActive"), Bitmap)
@@ -336,7 +346,9 @@ Public Class RemoteForm
             If ButtonSettings.Profile(12).ResFocusedImage <> Nothing Then
                 BitmapButtons(12).FocusedOrHoverImage = CType(ResMan.GetObject("SelDownNoActive"), Bitmap)
             End If
-            AppImage = New Bitmap(CType(ResMan.GetObject("ConnectedAreaInActive"), Bitmap))
+            Using ResImage As Bitmap = CType(ResMan.GetObject("ConnectedAreaInActive"), Bitmap)
+                AppImage = New Bitmap(ResImage)
+            End Using
         End If
 
         Dim CommonLabelColor As Color
@@ -348,7 +360,9 @@ Public Class RemoteForm
         End If
 
         If Not AppImage Is Nothing Then
+            Dim OldArea As Image = picConnectedArea.Image
             picConnectedArea.Image = AppImage
+            If OldArea IsNot Nothing Then OldArea.Dispose()
         End If
         lblConnectInf.ForeColor = CommonLabelColor
         lblConnectInf.BackColor = System.Drawing.Color.Transparent
@@ -359,6 +373,10 @@ Public Class RemoteForm
         BitmapButtons(12).Refresh()
         picConnectedArea.Refresh()
         lblConnectInf.Refresh()
+
+        For Each OldImage As Image In OldImages
+            If OldImage IsNot Nothing Then OldImage.Dispose()
+        Next
     End Sub
 
     Private Sub RemoteForm_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
