@@ -293,7 +293,10 @@ Partial Public Class RgnButton
 		Me.Height = bitmap.Height
 
         Dim bitmapRegionPath As GraphicsPath = CalculateControlGraphicsPath(bitmap)
+        Dim oldRegion As Region = Me.Region
         Me.Region = New Region(bitmapRegionPath)
+        bitmapRegionPath.Dispose()
+        If Not oldRegion Is Nothing Then oldRegion.Dispose()
 	End Sub
 
 	Private Function CalculateControlGraphicsPath(ByVal bitmap As Bitmap) As GraphicsPath
@@ -450,7 +453,7 @@ Partial Public Class RgnButton
         ' is about 1 s, 2 s, then every 0.5 s.
         If m_KeyRepeat Then
             If m_BtnPushedCnt > m_KeyRepeatChange Then
-                If m_BtnPushedCnt Mod m_KeyRepeatTimeSnd = 0 Then
+                If m_KeyRepeatTimeSnd > 0 AndAlso m_BtnPushedCnt Mod m_KeyRepeatTimeSnd = 0 Then
                     OnClick(New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                     If IsMouseLeftButtonDownNow() = False Then tmrKeyTimer.Enabled = False
                 End If
