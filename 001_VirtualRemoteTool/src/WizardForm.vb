@@ -345,6 +345,7 @@ Public Class WizardForm
                     '現在表示している画面に戻す
                     Me.ChangePanel(ChangePanelType.Refresh, m_Panels(Me.WizardControl.CurrentStep), Nothing)
 
+                    dlg.Dispose()
                     e.Cancel = True
                     LocalProcessing = False
                     Return
@@ -365,6 +366,7 @@ Public Class WizardForm
                     '0.1秒待機する
                     CommonLib.WaitDoEventsMillisecond(1)
                 End If
+                dlg.Dispose()
             End If
         End If
 
