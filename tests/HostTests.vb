@@ -1,5 +1,5 @@
 ''' <summary>
-''' The host's jobs (J1-J13, J15, J16, J20-J22) through MainControlForm as the start creates it:
+''' The host's jobs through MainControlForm as the start creates it:
 ''' tray menu items and the remote window, against a stand-in projector of their own.
 ''' </summary>
 Public Class HostTests

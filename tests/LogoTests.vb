@@ -1,7 +1,7 @@
 Imports System.Drawing.Imaging
 
 ''' <summary>
-''' Logo upload and logo password (J18, J19) through LogoForm and the host, each against its own
+''' Logo upload and logo password through LogoForm and the host, each against its own
 ''' stand-in projector of one of Profile.ini's logo models (Id 61 passcode, 62 password,
 ''' 63 run-length, 64 flash write), which keeps the logo it receives in Received.
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The toolbar skin (J13-J16) through the host, against a stand-in projector of its own.
+''' The toolbar skin through the host, against a stand-in projector of its own.
 ''' </summary>
 Public Class ToolbarTests
 

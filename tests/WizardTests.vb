@@ -1,5 +1,5 @@
 ''' <summary>
-''' The setup wizard (J17) as the start shows it with "use assist" on, against a stand-in projector
+''' The setup wizard as the start shows it with "use assist" on, against a stand-in projector
 ''' of its own (port and state per test).
 ''' </summary>
 Public Class WizardTests

@@ -1,5 +1,5 @@
 /* Stand-in for logo.dll, the logo encoders LogoForm.MakeTempImageFile calls for models with
-   UseLogoRunLengthEncoding (shared/STANDINS.md d). Its own simple run-length encoding:
+   UseLogoRunLengthEncoding. Its own simple run-length encoding:
 
    Input: data = w*h pixels, 4 bytes each (R, G, B, A; A unused), rows top-down, in a buffer of
    (w*h + 94) * 4 bytes (+32 for makelogoDDP4421). Each encoder writes its output over the buffer

@@ -1,5 +1,5 @@
 /* Stand-in for PelviNexCtlIf.dll (the projector control library PelviNexCtlIf.vb binds through LateBinding):
-   the 31 exports of shared/STANDINS.md a.5 over TCP to a projector, here stubs/projector (its comment has the
+   its 31 exports over TCP to a projector, here stubs/projector (its comment has the
    wire protocol). LAN (device 1) connects to the host and port given; serial (0), DDC/CI (3) and WinUSB (5)
    connect to $PELVINEX_PROJECTOR (host:port, default 127.0.0.1:7142).
    Returns: >= 0 success; -1 open pending; -2 unknown id or bad parameter; -3 the projector answers "not

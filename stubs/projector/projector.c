@@ -4,12 +4,12 @@
 
    Wire protocol: every request and reply is a frame  b0 b1 b2 hh ll <payload> cks, payload length
    ((hh & 0x0F) << 8) | ll, cks = (sum of all bytes before it) & 0xFF.
-   Requests: the frames of shared/STANDINS.md b.2 as PelviNexCtlIf.vb builds them, and the library's own:
+   Requests: the frames PelviNexCtlIf.vb builds, and the library's own:
      0E 01 00 00 01 s       power (1 on, 0 off)          0E 02 00 00 02 lo hi  input terminal
      0E 03/04/05 00 00 01 s picture / sound / OSD mute   0E 12 00 00 00        request code (reply ASCII)
      0E 10 00 hh ll text    v1 logo passcode             0E 11 00 hh ll text   v2 logo password check
      0E 13 00 hh ll k text  set logo password (kind k)   0E 14 00 hh ll k text delete logo password
-   A logo goes with the b.2 frames: 01 D3 06 parameters, 01 D3 03 update mode (needs the passcode or
+   A logo goes with those frames: 01 D3 06 parameters, 01 D3 03 update mode (needs the passcode or
    password first when one is set), 01 EF flash writes into logo memory, 01 D3 04 end (logo memory is
    written to --logo-out), 01 86 cancel.
    Reply:   b0|0x20 b1 b2 hh ll <data> cks, data from byte 5, at the offsets the program reads.
