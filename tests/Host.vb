@@ -121,8 +121,8 @@ Friend Module Host
     Private Sub AnswerMessageBoxes()
         For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
             If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
-                Dim text As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Messages.Add(CStr(text.GetValue(f)))
+                Dim textField As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Messages.Add(CStr(textField.GetValue(f)))
                 f.DialogResult = Answer
             End If
         Next

@@ -79,7 +79,7 @@ Public Class AboutForm
         Dim objAppAssembly As System.Reflection.Assembly
         Dim Attributes() As Object
         Dim CopyrightAttr As System.Reflection.AssemblyCopyrightAttribute
-        Dim sparsedCopyright As String = Nothing
+        Dim strCopyright As String = Nothing
 
         strVersion = System.Windows.Forms.Application.ProductVersion
         strAppProductName = System.Windows.Forms.Application.ProductName
@@ -91,18 +91,18 @@ Public Class AboutForm
 
         If Not Attributes Is Nothing AndAlso Attributes.Length > 0 Then
             CopyrightAttr = CType(Attributes(0), System.Reflection.AssemblyCopyrightAttribute)
-            sparsedCopyright = CopyrightAttr.Copyright
+            strCopyright = CopyrightAttr.Copyright
         End If
 
         ' Customized copyright string
         If (CopyrightYear <> Nothing) Then
             Dim strCopyrightTemp As String
             strCopyrightTemp = m_Resources.GetString("CopyrightYear")
-            sparsedCopyright = strCopyrightTemp.Replace("%1", CopyrightYear)
+            strCopyright = strCopyrightTemp.Replace("%1", CopyrightYear)
         End If
 
         lblProductName.Text = strAppProductName
-        lblCopyright.Text = sparsedCopyright
+        lblCopyright.Text = strCopyright
 
         ' get version from Windows Registry(For Setup version)
         strSerUpdtVer = GetSetupVersionString()
@@ -136,14 +136,14 @@ Public Class AboutForm
     Private Function GetAppVersionString() As String
         Dim strAppVer As String = Nothing
         Dim strAppVerArray() As String
-        Dim strVernMajor As Integer
-        Dim strVerMinor As Integer
+        Dim intVerMajor As Integer
+        Dim intVerMinor As Integer
 
         strAppVerArray = System.Windows.Forms.Application.ProductVersion.Split("."c)
         Try
-            strVernMajor = Integer.Parse(strAppVerArray(0))
-            strVerMinor = Integer.Parse(strAppVerArray(1))
-            strAppVer = String.Format("{0}.{1:D2}", strVernMajor, strVerMinor)
+            intVerMajor = Integer.Parse(strAppVerArray(0))
+            intVerMinor = Integer.Parse(strAppVerArray(1))
+            strAppVer = String.Format("{0}.{1:D2}", intVerMajor, intVerMinor)
 
         Catch e As Exception
             Console.WriteLine(e.Message)

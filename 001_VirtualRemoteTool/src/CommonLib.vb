@@ -12,10 +12,10 @@ Module CommonLib
     ''' </summary>
     Sub StrToByte(ByRef ByteBuff() As Byte, ByRef Src As String)
         Dim bytCnt As Integer
-        Dim sjisEnc As ASCIIEncoding = New ASCIIEncoding()
+        Dim asciiEnc As ASCIIEncoding = New ASCIIEncoding()
 
         ' バイト列からバイト数を取得
-        bytCnt = sjisEnc.GetBytes(Src, 0, Src.Length, ByteBuff, 0)
+        bytCnt = asciiEnc.GetBytes(Src, 0, Src.Length, ByteBuff, 0)
     End Sub
 
     ''' <summary>

@@ -15,7 +15,7 @@ Public Class LogoForm
     Public Declare Function makelogo2_1MB Lib "logo.dll" (ByVal data As IntPtr, ByVal w As Integer, ByVal h As Integer, ByVal location As Integer, ByVal protect As Integer) As Integer
 
     'メーカー定義モデル名、OEMコードを記録
-    Public Declare Function setHeader Lib "logo.dll" (ByVal mode As String, ByVal oem As String, ByVal der As String, ByVal add As UInt32, ByVal sz As Integer) As Integer
+    Public Declare Function setHeader Lib "logo.dll" (ByVal model As String, ByVal oem As String, ByVal der As String, ByVal add As UInt32, ByVal sz As Integer) As Integer
 
     'DDP4421ロゴ作成用プロトタイプ宣言
     Public Declare Function makelogoDDP4421 Lib "logo.dll" (ByVal data As IntPtr, ByVal w As Integer, ByVal h As Integer) As Integer

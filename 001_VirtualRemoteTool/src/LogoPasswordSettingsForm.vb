@@ -445,7 +445,7 @@ Public Class LogoPasswordSettingsForm
 
         ' True means the input is rejected and no event is raised. A comparison with Nothing here
         ' also matches an empty string.
-        Dim CommandTrigger As Boolean = False
+        Dim InputRejected As Boolean = False
 
         Select Case SettingsMode
 
@@ -457,12 +457,12 @@ Public Class LogoPasswordSettingsForm
                     txtNewPassword.Text = Nothing Then
 
                     ' パスワードが設定されていない場合はAPIは実行しない
-                    CommandTrigger = True
+                    InputRejected = True
 
                 ElseIf txtCnfPassword.Text <> txtNewPassword.Text Then
 
                     ' パスワードの不一致が検出された場合はAPIは実行しない
-                    CommandTrigger = True
+                    InputRejected = True
                 End If
 
             ' The current password must be present, and the two new entries must be non-empty and
@@ -473,18 +473,18 @@ Public Class LogoPasswordSettingsForm
                 If txtNowPassword.Text = Nothing Then
 
                     ' パスワードチェックNG
-                    CommandTrigger = True
+                    InputRejected = True
 
                 ElseIf txtCnfPassword.Text = Nothing AndAlso _
                     txtNewPassword.Text = Nothing Then
 
                     ' パスワードが設定されていない場合はAPIは実行しない
-                    CommandTrigger = True
+                    InputRejected = True
 
                 ElseIf txtCnfPassword.Text <> txtNewPassword.Text Then
 
                     ' パスワードの不一致が検出された場合はAPIは実行しない
-                    CommandTrigger = True
+                    InputRejected = True
                 End If
 
             ' Only the current password is required. It is not compared with anything here.
@@ -494,13 +494,13 @@ Public Class LogoPasswordSettingsForm
                 If txtNowPassword.Text = Nothing Then
 
                     ' パスワードチェックNG
-                    CommandTrigger = True
+                    InputRejected = True
                 End If
 
         End Select
 
         ' パスワードチェックNGの場合
-        If CommandTrigger = True Then
+        If InputRejected = True Then
 
             ' 処理を抜ける
             Dim AppName As String = m_Resources.GetString("CommonAppName")

@@ -101,20 +101,20 @@ Partial Public Class MainControlForm
             AddHandler Me.PjSearch.OnCloseShowHelp, AddressOf Me.PjSearchShowHelp
         End If
 
-        Dim LangStr As Integer
+        Dim LangOpt As Integer
         ' Japanese and Chinese each map to their own value, and every other language falls back to
         ' 1.
         Select Case Me.AppCtlInf.CurrentLanguage
             Case LanguageCodeTable.LANGUAGE_CODE.LC_JAPANESE
-                LangStr = 0
+                LangOpt = 0
             Case LanguageCodeTable.LANGUAGE_CODE.LC_CHINESE
-                LangStr = 7
+                LangOpt = 7
             Case Else
-                LangStr = 1
+                LangOpt = 1
         End Select
 
         Dim AbortFlag As Boolean = False
-        If Me.PjSearch.PreConnectSelectCreate(Me, LangStr) < 0 Then
+        If Me.PjSearch.PreConnectSelectCreate(Me, LangOpt) < 0 Then
             AbortFlag = True
         Else
             Me.PjSearch.PreConnectSelectLastPj(Host)
@@ -626,7 +626,7 @@ Partial Public Class MainControlForm
                     Me.CommDevId = ret
                 End If
             Else
-                Me.CommOpneErrorMsgDraw(ret)
+                Me.CommOpenErrorMsgDraw(ret)
 
                 Return ret
             End If
@@ -669,7 +669,7 @@ Partial Public Class MainControlForm
     ''' Codes -2 to -10 that are listed get specific text, most with the code appended. Any other
     ''' code, including -1 and -8, gets the generic failed-connection message.
     ''' </summary>
-    Private Sub CommOpneErrorMsgDraw(ByVal errno As Integer)
+    Private Sub CommOpenErrorMsgDraw(ByVal errno As Integer)
         Dim msgTitle As String
         Dim msgBody As String
         Dim MsgStr As String
@@ -937,9 +937,9 @@ Partial Public Class MainControlForm
     ''' unchanged and returns False.
     ''' </summary>
     Private Function NeedExchangeComponentTerminal(ByRef term As Byte) As Boolean
-        Dim RetStr As Boolean
+        Dim Exchanged As Boolean
 
-        RetStr = False
+        Exchanged = False
         If term = 18 Then
 
             Dim i As Integer
@@ -964,7 +964,7 @@ Partial Public Class MainControlForm
                        System.Convert.ToUInt32(MdlType(i))
 
                 If lWk = pjCode Then
-                    RetStr = True
+                    Exchanged = True
                     term = 16
                     Exit For
                 End If
@@ -973,7 +973,7 @@ Partial Public Class MainControlForm
 
         End If
 
-        Return RetStr
+        Return Exchanged
 
     End Function
 

@@ -920,15 +920,15 @@ Partial Public Class MainControlForm
     '----------------------------------------------------------------------------------------------------------------------
     '   フリーズ
     '----------------------------------------------------------------------------------------------------------------------
-    Private Function funcFreeze(ByVal devid As Integer, ByVal mute As Integer) As Integer
+    Private Function funcFreeze(ByVal devid As Integer, ByVal freeze As Integer) As Integer
         Dim RetValue As Integer
-        Dim nowMute As Byte
+        Dim nowFreeze As Byte
 
         If IsDemo Then
             RetValue = PJCOM_SUCCESS
         Else
-            ' The freeze state returned in nowMute is discarded.
-            RetValue = CommSdk.PJSetFreeze(devid, mute, nowMute)
+            ' The freeze state returned in nowFreeze is discarded.
+            RetValue = CommSdk.PJSetFreeze(devid, freeze, nowFreeze)
         End If
 
         Return RetValue

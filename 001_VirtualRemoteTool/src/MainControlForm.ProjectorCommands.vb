@@ -882,18 +882,18 @@ LABEL_SKIP_CHECK_RESOLUTION:
             ' Success; a positive status from the passcode queries also stops it here.
             If message = Nothing AndAlso LogoAuthorityStatus = ErrorCodeTable.Success Then
                 Dim tmp(0 To 4096) As Byte
-                Dim tmp_jpg(0 To 4096) As Byte
+                Dim pathBytes(0 To 4096) As Byte
                 ' The path goes to funcInitLogo as bytes in the code page of the current language.
                 ' strlen is counted in that same code page, so the copy below takes every byte.
                 tmp = System.Text.Encoding.Unicode.GetBytes(LogoParam.ImageFile)
-                tmp_jpg = System.Text.Encoding.Convert(System.Text.Encoding.Unicode, System.Text.Encoding.GetEncoding(m_LanguageCode.GetEncodingInt(m_LanguageCode.CurrentLanguageCode)), tmp)
+                pathBytes = System.Text.Encoding.Convert(System.Text.Encoding.Unicode, System.Text.Encoding.GetEncoding(m_LanguageCode.GetEncodingInt(m_LanguageCode.CurrentLanguageCode)), tmp)
                 Dim strlen As Integer = System.Text.Encoding.GetEncoding(m_LanguageCode.GetEncodingInt(m_LanguageCode.CurrentLanguageCode)).GetByteCount(LogoParam.ImageFile)
                 Dim i As Integer
                 ' The array has strlen + 2 elements, with the NUL terminator at index strlen. For
                 ' example, an 8-byte path fills 0 to 7 and ends at 8.
                 Dim logopath(strlen + 1) As Byte
                 For i = 0 To strlen - 1
-                    logopath(i) = tmp_jpg(i)
+                    logopath(i) = pathBytes(i)
                 Next
                 logopath(strlen) = &H0
                 LogoAuthorityStatus = funcInitLogo(CommDevId, logopath(0))

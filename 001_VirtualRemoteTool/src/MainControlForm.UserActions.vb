@@ -219,16 +219,16 @@ Partial Public Class MainControlForm
 
 #Region "OSDMuteON Event"
                 Case VRTActionEventArgs.Action.OSDMuteOn
-                    Dim fc As Integer = OSDMuteProc(1)
-                    If (fc <> 0) Then
+                    Dim OSDMuteOnRet As Integer = OSDMuteProc(1)
+                    If (OSDMuteOnRet <> 0) Then
                         RaiseEvent ChangeProjectorStatus(AppCtlInf, CurrentProfile, Nothing)
                     End If
 #End Region
 
 #Region "OSDMuteOFF Event"
                 Case VRTActionEventArgs.Action.OSDMuteOff
-                    Dim fc As Integer = OSDMuteProc(0)
-                    If (fc <> 0) Then
+                    Dim OSDMuteOffRet As Integer = OSDMuteProc(0)
+                    If (OSDMuteOffRet <> 0) Then
                         RaiseEvent ChangeProjectorStatus(AppCtlInf, CurrentProfile, Nothing)
                     End If
 #End Region
@@ -236,16 +236,16 @@ Partial Public Class MainControlForm
 
 #Region "Freeze On Event"
                 Case VRTActionEventArgs.Action.FreezeOn
-                    Dim nfzcCode As Integer = FreezeProc(1)
-                    If (nfzcCode <> 0) Then
+                    Dim nFreezeOnRet As Integer = FreezeProc(1)
+                    If (nFreezeOnRet <> 0) Then
                         RaiseEvent ChangeProjectorStatus(AppCtlInf, CurrentProfile, Nothing)
                     End If
 #End Region
 
 #Region "Freeze Off Event"
                 Case VRTActionEventArgs.Action.FreezeOff
-                    Dim nfzcCode As Integer = FreezeProc(0)
-                    If (nfzcCode <> 0) Then
+                    Dim nFreezeOffRet As Integer = FreezeProc(0)
+                    If (nFreezeOffRet <> 0) Then
                         RaiseEvent ChangeProjectorStatus(AppCtlInf, CurrentProfile, Nothing)
                     End If
 #End Region

@@ -417,7 +417,7 @@ Public Class PelviNexSearch
     End Sub
     '±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±±
 
-    Private Sub ConnectSelectCallback(ByVal idMessage As Integer, ByVal lErrCodeErrCode As Integer, ByVal pResultPtr As IntPtr, ByVal wParam As Integer, ByVal lParam As Integer)
+    Private Sub ConnectSelectCallback(ByVal idMessage As Integer, ByVal lErrCode As Integer, ByVal pResultPtr As IntPtr, ByVal wParam As Integer, ByVal lParam As Integer)
         ' Stores the message id and error code little-endian in the first eight bytes, at the
         ' CS_RESULT offsets 0 and 4. For example, idMessage 2000 (&H7D0) becomes D0 07 00 00.
         m_csResult(0) = idMessage And &HFF
@@ -425,12 +425,12 @@ Public Class PelviNexSearch
         m_csResult(2) = (idMessage >> 16) And &HFF
         m_csResult(3) = (idMessage >> 24) And &HFF
 
-        m_csResult(4) = lErrCodeErrCode And &HFF
-        m_csResult(5) = (lErrCodeErrCode >> 8) And &HFF
-        m_csResult(6) = (lErrCodeErrCode >> 16) And &HFF
-        m_csResult(7) = (lErrCodeErrCode >> 24) And &HFF
+        m_csResult(4) = lErrCode And &HFF
+        m_csResult(5) = (lErrCode >> 8) And &HFF
+        m_csResult(6) = (lErrCode >> 16) And &HFF
+        m_csResult(7) = (lErrCode >> 24) And &HFF
 
-        If ((lErrCodeErrCode = CS_STAT_OK) AndAlso (idMessage = CS_MSG_OKBUTTON)) Then
+        If ((lErrCode = CS_STAT_OK) AndAlso (idMessage = CS_MSG_OKBUTTON)) Then
             ' Only an OK message with CS_STAT_OK carries a result block. The copy starts at
             ' offset 0, so it overwrites the eight header bytes written above with the native
             ' ones.
@@ -438,7 +438,7 @@ Public Class PelviNexSearch
         End If
 
         m_idMessage = idMessage
-        m_lErrCode = lErrCodeErrCode
+        m_lErrCode = lErrCode
         ' The callback returns to the dialog at once, and the destroy or restart call runs on
         ' a separate background thread. The events are therefore raised off the UI thread, so
         ' form handlers must marshal back with Invoke before touching controls.
@@ -453,15 +453,15 @@ Public Class PelviNexSearch
         ' m_lErrCode and m_csResult while this thread is still running. The result buffer is
         ' cloned for the same reason.
         Dim idMessage As Integer = Me.m_idMessage
-        Dim lErrCodeErrCode As Long = Me.m_lErrCode
-        Dim m_csResult() As Byte = CType(Me.m_csResult.Clone(), Byte())
+        Dim lErrCode As Long = Me.m_lErrCode
+        Dim csResult() As Byte = CType(Me.m_csResult.Clone(), Byte())
 
         ' A non-zero error code raises no event and leaves DialogCallFlg and the native handle
         ' as they are.
-        If (lErrCodeErrCode = CS_STAT_OK) Then
+        If (lErrCode = CS_STAT_OK) Then
             Select Case idMessage
                 Case CS_MSG_OKBUTTON
-                    m_strIP = PjSearchResultStringGet(m_csResult, GET_MODE_SELECTABLE)
+                    m_strIP = PjSearchResultStringGet(csResult, GET_MODE_SELECTABLE)
                     ConnectSelectDestroy(hConnectPtr)
                     hConnectPtr = IntPtr.Zero
                     DialogCallFlg = 0

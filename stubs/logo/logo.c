@@ -84,9 +84,9 @@ int makelogo(uint8_t *data, int w, int h, int location, int protect) { return en
 int makelogo2(uint8_t *data, int w, int h, int location, int protect) { return encode(data, w, h, location, protect, 2); }
 int makelogo_1MB(uint8_t *data, int w, int h, int location, int protect) { return encode(data, w, h, location, protect, 3); }
 
-int setHeader(const char *mode, const char *o, const char *der, uint32_t add, int sz) {
-    if (!mode || !o || !der || strlen(mode) + strlen(o) + strlen(der) > 24) return -1;
-    strcpy(model, mode); strcpy(oem, o); strcpy(derived, der);
+int setHeader(const char *mdl, const char *o, const char *der, uint32_t add, int sz) {
+    if (!mdl || !o || !der || strlen(mdl) + strlen(o) + strlen(der) > 24) return -1;
+    strcpy(model, mdl); strcpy(oem, o); strcpy(derived, der);
     address = add;
     return 0;
 }
