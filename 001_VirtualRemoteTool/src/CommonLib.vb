@@ -137,7 +137,7 @@ Module CommonLib
         ' the test below relies on.
         hMon = EnumMonitors.GetDisplayMonitorInfoFromRect _
                                         (rcHitTest, udtMoninf, MONITOR_DEFAULTTONULL)
-        If (hMon = MONITOR_DEFAULTTONULL) Then
+        If (hMon = 0) Then
             ' 新しい位置でウィンドウのある部分がすべて見えない
 
             ' プライマリディスプレイの位置を取得
@@ -201,7 +201,7 @@ Module CommonLib
 
         hMon = EnumMonitors.GetDisplayMonitorInfoFromRect _
                                         (rcHitTest, udtMoninf, MONITOR_DEFAULTTONULL)
-        If (hMon = MONITOR_DEFAULTTONULL) Then
+        If (hMon = 0) Then
             ' 新しい位置でウィンドウのある部分がすべて見えない
 
             ' プライマリディスプレイの位置を取得

@@ -110,9 +110,9 @@ Public Class RemoteButtonSettings
         With Profile(REMOTE_BUTTON_COMPUTER1)
             .ResNormalImage = "Com1Normal"
             .ResPushedImage = "Com1Pushed"
-            .Left(0) = REMOTE_BUTTON_RIGHT
+            .Left(0) = 11
             .Top(0) = 70
-            .Left(1) = REMOTE_BUTTON_VOLUME_UP
+            .Left(1) = 16
             .Top(1) = 99
             .ResToolTipText = "REMOTE_TOOLTIP_COMPUTER1"
             .RemoteCodeNormal = 229
@@ -143,9 +143,9 @@ Public Class RemoteButtonSettings
 		With Profile(REMOTE_BUTTON_VIDEO)
 			.ResNormalImage = "VidNormal"
 			.ResPushedImage = "VidPushed"
-			.Left(0) = REMOTE_BUTTON_RIGHT
+			.Left(0) = 11
 			.Top(0) = 90
-			.Left(1) = REMOTE_BUTTON_VOLUME_UP
+			.Left(1) = 16
 			.Top(1) = 130
 			.ResToolTipText = "REMOTE_TOOLTIP_VIDEO"
 			.RemoteCodeNormal = 261
@@ -274,9 +274,9 @@ Public Class RemoteButtonSettings
 			.ResNormalImage = "VolDownNormal"
 			.ResPushedImage = "VolDownPushed"
 
-			.Left(0) = REMOTE_BUTTON_EXIT
+			.Left(0) = 14
 			.Top(0) = 199
-			.Left(1) = REMOTE_BUTTON_ECO_MODE
+			.Left(1) = 20
 			.Top(1) = 293
 
 			.ResToolTipText = "REMOTE_TOOLTIP_VOLUME_DOWN"
@@ -330,9 +330,9 @@ Public Class RemoteButtonSettings
 			.ResNormalImage = "PicNormal"
 			.ResPushedImage = "PicPushed"
 
-			.Left(0) = REMOTE_BUTTON_LEFT
+			.Left(0) = 10
 			.Top(0) = 223
-			.Left(1) = REMOTE_BUTTON_VOLUME_DOWN
+			.Left(1) = 15
 			.Top(1) = 330
 
 			.ResToolTipText = "REMOTE_TOOLTIP_PICTURE"
@@ -369,9 +369,9 @@ Public Class RemoteButtonSettings
             .ResNormalImage = "MutNormal"
             .ResPushedImage = "MutPushed"
 
-            .Left(0) = REMOTE_BUTTON_LEFT
+            .Left(0) = 10
             .Top(0) = 243
-            .Left(1) = REMOTE_BUTTON_VOLUME_DOWN
+            .Left(1) = 15
             .Top(1) = 361
 
             .ResToolTipText = "REMOTE_TOOLTIP_AVMUTE"
