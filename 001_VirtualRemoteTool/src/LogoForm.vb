@@ -65,8 +65,7 @@ Public Class LogoForm
 
 
     ''' <summary>
-    ''' These are the ComboItem.FormatType codes. MakeTempImageFile relies on PNG_FULLCOLORS being
-    ''' 3.
+    ''' These are the ComboItem.FormatType codes.
     ''' </summary>
     Public Const GIF_256COLORS As Short = 1
     Public Const PNG_256COLORS As Short = 2
@@ -674,7 +673,7 @@ CBO_FORMAT_ERR:
         End If
 
         '　イメージファイルのみ処理
-        sExt = Me.ParsePath(FPath, 3)
+        sExt = Me.ParsePath(FPath, ParseType.EXT)
         sExt = sExt.ToLower()
 
         ' The extension check is case-insensitive and only accepts formats LEAD is asked to read
@@ -703,8 +702,8 @@ CBO_FORMAT_ERR:
                 End If
             Next
 
-            If (cboSelFile.Items.Count) = 10 Then
-                cboSelFile.Items.RemoveAt(9)
+            If (cboSelFile.Items.Count) = HistSetting.LOGO_SEL_HIST_MAX Then
+                cboSelFile.Items.RemoveAt(HistSetting.LOGO_SEL_HIST_MAX - 1)
             End If
 
             '　ファイル選択(MRU)に追加
@@ -1597,11 +1596,11 @@ CHKGIF_ERR:
             ChangeType = CType(cmbFormat.SelectedItem, ComboItem).FormatType
 
             ' Used by the "as-is" option when the size still has to be padded. Such an image
-            ' cannot go out unchanged, so the profile decides the type: PNGImage models get 3,
-            ' which equals PNG_FULLCOLORS, and the rest get standard JPEG.
+            ' cannot go out unchanged, so the profile decides the type: PNGImage models get
+            ' PNG_FULLCOLORS, and the rest get standard JPEG.
             If JPGCommpStandard Then
                 If m_Profile.Func.LogoSupportImageType = LogoSupportImageTypeVal.PNGImage Then
-                    ChangeType = 3
+                    ChangeType = PNG_FULLCOLORS
                 Else
                     ChangeType = JPG_COMMP_STANDARD
                 End If

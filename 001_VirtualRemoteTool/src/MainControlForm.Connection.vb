@@ -103,14 +103,14 @@ Partial Public Class MainControlForm
 
         Dim LangOpt As Integer
         ' Japanese and Chinese each map to their own value, and every other language falls back to
-        ' 1.
+        ' English.
         Select Case Me.AppCtlInf.CurrentLanguage
             Case LanguageCodeTable.LANGUAGE_CODE.LC_JAPANESE
-                LangOpt = 0
+                LangOpt = PelviNexSearch.CS_LANGOPT_JAPAN
             Case LanguageCodeTable.LANGUAGE_CODE.LC_CHINESE
-                LangOpt = 7
+                LangOpt = PelviNexSearch.CS_LANGOPT_CHINESE
             Case Else
-                LangOpt = 1
+                LangOpt = PelviNexSearch.CS_LANGOPT_ENGLISH
         End Select
 
         Dim AbortFlag As Boolean = False
@@ -189,7 +189,7 @@ Partial Public Class MainControlForm
                 ' view is not shown here.
                 IsToolBarShow = False
 
-                Me.StateTransition = 0
+                Me.StateTransition = STATE_RESET_ALL
             End If
 
             ' The handlers added when the search object was created are removed before it is
@@ -206,13 +206,13 @@ Partial Public Class MainControlForm
 
             ' Bit value 2 of StateTransition means the search was opened from the communication
             ' settings, so control goes back there and the state is kept.
-            If (Me.StateTransition And 2) <> 0 Then
+            If (Me.StateTransition And STATE_COMM_LAN_SET) <> 0 Then
                 Dim EventArgs As New VRTActionEventArgs
                 EventArgs.UserAction = VRTActionEventArgs.Action.ViewCommSettingsFromOptionSettings
 
                 Me.BeginInvoke(Me.m_InvVRTActionProcProc, New Object() {Me, EventArgs})
             Else
-                Me.StateTransition = 0
+                Me.StateTransition = STATE_RESET_ALL
                 If Me.AppCtlInf.AppOption.AppOption.Skin = True Then
                     ShowAnyForm(ViewFromValue.Remote)
                 Else
@@ -419,7 +419,7 @@ Partial Public Class MainControlForm
                 ' Closing and resetting the id to -1 on a failed read makes CommStartProc reopen
                 ' the device next time, not reuse a dead handle.
                 Me.CommSdk.PJCommDevClose(Me.CommDevId)
-                Me.CommDevId = -1
+                Me.CommDevId = INVALID_DATA
 
             End If
         End If
@@ -498,7 +498,7 @@ Partial Public Class MainControlForm
             conSub.InfoMsg = Me.m_Resources.GetString("SPL_WIN4")
             System.Windows.Forms.Application.DoEvents()
 
-            apiRet = Me.CommSdk.DdcCiSetLibraryOption(0, selfDeterm(execCnt), True)
+            apiRet = Me.CommSdk.DdcCiSetLibraryOption(OPT_COMMLOGIC, selfDeterm(execCnt), True)
 
             comRet = Me.funcConnectDeviceOpen(deviceType, devName, devOption, conSub)
 
@@ -537,7 +537,7 @@ Partial Public Class MainControlForm
                     Exit For
                 Else
                     Me.CommSdk.PJCommDevClose(Me.CommDevId)
-                    Me.CommDevId = -1
+                    Me.CommDevId = INVALID_DATA
 
                 End If
 
@@ -548,7 +548,7 @@ Partial Public Class MainControlForm
             ' After two failed attempts the library is left on the second logic tried, so it is
             ' set back to the saved one.
             If Me.CommLogic = -1 Then
-                apiRet = Me.CommSdk.DdcCiSetLibraryOption(0, Me.AppCtlInf.AppOption.Device.DdcCiCommLogic, True)
+                apiRet = Me.CommSdk.DdcCiSetLibraryOption(OPT_COMMLOGIC, Me.AppCtlInf.AppOption.Device.DdcCiCommLogic, True)
             End If
 
         End If
@@ -583,7 +583,7 @@ Partial Public Class MainControlForm
         Compulsion = True
 
         '通信デバイスが開かれていない
-        If Me.CommDevId = -1 Then
+        If Me.CommDevId = INVALID_DATA Then
             Dim deviceType As Integer
             Dim devName As String = Nothing
             Dim devOption As String = Nothing

@@ -339,7 +339,7 @@ Partial Public Class MainControlForm
         ' The acknowledge timeout drops to 2000 ms during the search so that a wrong speed fails
         ' sooner. It goes back to 5000 ms after the loop, so every exit must leave through the
         ' loop and never return from inside it.
-        RetValue = CommSdk.PJCommDevSetAckTimeoutAndReSendCount(0, TRANSPORT_TIMEOUT_SIO_SEARCH, 0)
+        RetValue = CommSdk.PJCommDevSetAckTimeoutAndReSendCount(PJCOMM_DEV_FOR_PJCOMM, TRANSPORT_TIMEOUT_SIO_SEARCH, 0)
 
         ' Indexes run from 4 down to 0, so the speeds are tried as 38400, 19200, 9600, 4800 and,
         ' last, 115200.
@@ -407,7 +407,7 @@ Partial Public Class MainControlForm
             End If
         Next
 
-        RetValue = CommSdk.PJCommDevSetAckTimeoutAndReSendCount(0, TRANSPORT_TIMEOUT, 0)
+        RetValue = CommSdk.PJCommDevSetAckTimeoutAndReSendCount(PJCOMM_DEV_FOR_PJCOMM, TRANSPORT_TIMEOUT, 0)
 
         Return devid
     End Function
@@ -1236,7 +1236,7 @@ Partial Public Class MainControlForm
         Dim result As Integer
 
         ' Uses the same 2000 ms search timeout, which goes back to 5000 ms after the loop.
-        result = CommSdk.PJCommDevSetAckTimeoutAndReSendCount(0, TRANSPORT_TIMEOUT_SIO_SEARCH, 0)
+        result = CommSdk.PJCommDevSetAckTimeoutAndReSendCount(PJCOMM_DEV_FOR_PJCOMM, TRANSPORT_TIMEOUT_SIO_SEARCH, 0)
 
         For i = 0 To SpeedStr.Length - 1
             ' progbar is Nothing here, so an open that stays pending cannot be cancelled.
@@ -1260,7 +1260,7 @@ Partial Public Class MainControlForm
             CommonLib.WaitDoEvents(1)
         Next i
 
-        result = CommSdk.PJCommDevSetAckTimeoutAndReSendCount(0, TRANSPORT_TIMEOUT, 0)
+        result = CommSdk.PJCommDevSetAckTimeoutAndReSendCount(PJCOMM_DEV_FOR_PJCOMM, TRANSPORT_TIMEOUT, 0)
 
         Return devid
     End Function

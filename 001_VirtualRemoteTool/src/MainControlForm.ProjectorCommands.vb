@@ -745,7 +745,7 @@ Partial Public Class MainControlForm
                                 ' Both sides must lie between 16 and the panel size, ends
                                 ' included. On a 1920x1200 panel, 16x16 and 1920x1200 pass, while
                                 ' 15 pixels wide fails.
-                                If (LogoParam.BitmapWidth >= 16 AndAlso LogoParam.BitmapWidth <= ImageMaxWidth) AndAlso (LogoParam.BitmapHeight >= 16 AndAlso LogoParam.BitmapHeight <= ImageMaxHeight) Then
+                                If (LogoParam.BitmapWidth >= ResolutionXMin AndAlso LogoParam.BitmapWidth <= ImageMaxWidth) AndAlso (LogoParam.BitmapHeight >= ResolutionYMin AndAlso LogoParam.BitmapHeight <= ImageMaxHeight) Then
                                     ' Both jumps go to the label right after this block, so either
                                     ' one ends the resolution checks.
                                     GoTo LABEL_SKIP_CHECK_RESOLUTION
@@ -754,9 +754,9 @@ Partial Public Class MainControlForm
                                     ' Values are appended in this order: minimum width, minimum
                                     ' height, maximum width, maximum height.
                                     message = m_Resources.GetString("ErrMsgResolutionOutOfRange")
-                                    tmp = 16.ToString
+                                    tmp = ResolutionXMin.ToString
                                     message = AppendStringMsg(message, tmp)
-                                    tmp = 16.ToString
+                                    tmp = ResolutionYMin.ToString
                                     message = AppendStringMsg(message, tmp)
                                     tmp = ImageMaxWidth.ToString
                                     message = AppendStringMsg(message, tmp)
@@ -905,7 +905,7 @@ LABEL_SKIP_CHECK_RESOLUTION:
                     Dim uamax As Integer
 
                     'タイムアウト値の設定
-                    CommSdk.PJSetStatusCheckTimeForSetLogo(30000)
+                    CommSdk.PJSetStatusCheckTimeForSetLogo(LOGO_TRANSPORT_POLLING_TIMEOUT)
                     ' For the upload only, the command channel gets a longer ack timeout and no
                     ' resends.
                     CommSdk.PJCommDevSetAckTimeoutAndReSendCount(PJCOMM_DEV_FOR_PJCOMM, LOGO_TRANSPORT_TIMEOUT, 0)

@@ -368,7 +368,7 @@ Partial Public Class MainControlForm
                 po.UserAction = VRTActionEventArgs.Action.Reconnect
             ElseIf choice = CommSetLanForm.UserActionValue.AutoSearch Then
                 po.UserAction = VRTActionEventArgs.Action.AutoSearchFromCommSettings
-            ElseIf (StateTransition And 1) <> 0 Then
+            ElseIf (StateTransition And STATE_OPTION_SET) <> 0 Then
                 po.UserAction = VRTActionEventArgs.Action.ViewOptionSettings
             Else
                 po = Nothing

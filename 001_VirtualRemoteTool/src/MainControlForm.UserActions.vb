@@ -75,7 +75,7 @@ Partial Public Class MainControlForm
 
                     ' Clear both StateTransition bits, because a reconnect starts the settings
                     ' flow over.
-                    StateTransition = 0
+                    StateTransition = STATE_RESET_ALL
                     Dim bShowForm As Boolean = False
                     Dim po As VRTActionEventArgs = Nothing
                     ' Result 1 shows the main view, and -2 starts an automatic search. Any other
@@ -144,7 +144,7 @@ Partial Public Class MainControlForm
                     FrmManeger.AllFormDelete()
 
                     WizardControl.CurrentStep = WizardControlInfo.CurrentStepVal.Step1
-                    WizardControl.CommResult = -1000
+                    WizardControl.CommResult = WizardControlInfo.WizardCondition.ErrPjSepa
                     WizardControl.ErrCode = 0
                     WizardControl.ErrCodeDetail = 0
                     WizardControl.DisplaySwitchFailStatus = False
@@ -444,11 +444,10 @@ Partial Public Class MainControlForm
                 Case VRTActionEventArgs.Action.ViewCommSettings, VRTActionEventArgs.Action.ViewCommSettingsFromOptionSettings
                     'Main,Remote,ToolbarからViewCommSettingsEventが発行されたがOKの処理を行っていないためこの処理を行う
                     'つまり通常の編集処理
-                    If (StateTransition And 2) <> 0 Then
-                        ' Byte.MaxValue - 2 = 253 clears only bit 2. For example, 3 And 253 = 1.
-                        StateTransition = StateTransition And (Byte.MaxValue - 2)
+                    If (StateTransition And STATE_COMM_LAN_SET) <> 0 Then
+                        StateTransition = StateTransition And STATE_COMM_LAN_RESET
                     ElseIf (e.UserAction = VRTActionEventArgs.Action.ViewCommSettingsFromOptionSettings) Then
-                        StateTransition = StateTransition Or 1
+                        StateTransition = StateTransition Or STATE_OPTION_SET
                     Else
                         WorkAppOption.Copy(AppCtlInf.AppOption)
                     End If
@@ -517,8 +516,8 @@ Partial Public Class MainControlForm
 
 #Region "ViewOptionSettings Event"
                 Case VRTActionEventArgs.Action.ViewOptionSettings
-                    If (StateTransition And 1) <> 0 Then
-                        StateTransition = StateTransition And (Byte.MaxValue - 1)
+                    If (StateTransition And STATE_OPTION_SET) <> 0 Then
+                        StateTransition = StateTransition And STATE_OPTION_RESET
                     Else
                         WorkAppOption.Copy(AppCtlInf.AppOption)
                     End If
@@ -576,7 +575,7 @@ Partial Public Class MainControlForm
                     FrmManeger.AllFormDelete()
 
                     If (e.UserAction = VRTActionEventArgs.Action.AutoSearchFromCommSettings) Then
-                        StateTransition = StateTransition Or 2
+                        StateTransition = StateTransition Or STATE_COMM_LAN_SET
                     End If
 
                     ShowPjSearch()

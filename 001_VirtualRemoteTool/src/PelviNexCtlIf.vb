@@ -19,8 +19,7 @@ Public Class PelviNexCtlIf
     Public Const DDCCI_COMM_LENGTH_VRTAPP As Integer = 32
 
     ''' <summary>
-    ''' These are values for the Retry argument of PJAnyCommand3. PJSetRemoteKeyCode passes the
-    ''' literal 0, which equals DDCCI_RETRY_ERRTRANSMITONLY.
+    ''' These are values for the Retry argument of PJAnyCommand3.
     ''' </summary>
     Private Const DDCCI_RETRY_NONE As Integer = -1
     Private Const DDCCI_RETRY_ERRTRANSMITONLY As Integer = 0    '送信するが、エラーならリトライしない
@@ -437,9 +436,8 @@ Public Class PelviNexCtlIf
         ScrData(6) = dat(1)
         sums = CheckSumCal(ScrData, 7)
         ScrData(7) = sums
-        ' The Retry value 0 equals DDCCI_RETRY_ERRTRANSMITONLY. Only the return code is passed
-        ' back, and the reply is not read.
-        Result = PJAnyCommand3(DevId, ScrData(0), 8, RecvData(0), i, 0)
+        ' Only the return code is passed back, and the reply is not read.
+        Result = PJAnyCommand3(DevId, ScrData(0), 8, RecvData(0), i, DDCCI_RETRY_ERRTRANSMITONLY)
         Return Result
     End Function
     ' **

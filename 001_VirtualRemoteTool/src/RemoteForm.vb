@@ -230,10 +230,10 @@ Public Class RemoteForm
 		Dim XPos As Integer = AppCtlInf.AppOption.Position.RemoteLeft
 		Dim YPos As Integer = AppCtlInf.AppOption.Position.RemoteTop
 
-		' -99999 marks a position that was never saved, and the form is centred in the working
+		' DEF_POSITION marks a position that was never saved, and the form is centred in the working
 		' area instead. Integer division is used: a 1920×1040 area and a 200×400 form give (860,
 		' 320).
-		If XPos = -99999 Or YPos = -99999 Then
+		If XPos = PositionSetting.DEF_POSITION Or YPos = PositionSetting.DEF_POSITION Then
 			Dim X As Integer
 			Dim Y As Integer
 
