@@ -64,10 +64,9 @@ Public Class LateBinding
     ''' invoking it.
     ''' </summary>
     Public Function GetDelegate(ByVal procName As String, ByVal delegateType As Type) As [Delegate]
-        Dim proc As IntPtr = CType(GetProcAddress(hLib, procName), System.IntPtr)
+        Dim proc As IntPtr = GetProcAddress(hLib, procName)
         If proc <> IntPtr.Zero Then
-            Dim fn As [Delegate] = Marshal.GetDelegateForFunctionPointer(proc, delegateType)
-            Return fn
+            Return Marshal.GetDelegateForFunctionPointer(proc, delegateType)
         End If
         Return Nothing
     End Function

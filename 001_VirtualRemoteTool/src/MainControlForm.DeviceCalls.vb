@@ -114,7 +114,7 @@ Partial Public Class MainControlForm
                                     PgBar = New WaitProgressForm
                                     PgBar.InfoMsg = m_Resources.GetString("PleaseWaitMsg")
 
-                                    PgBar.Show(CType(FrmShow, IWin32Window))
+                                    PgBar.Show(FrmShow)
                                     Application.DoEvents()
 
                                     ' Progress per waited step: with ChgStandbyModeAfterWait at 8,
@@ -194,7 +194,7 @@ Partial Public Class MainControlForm
                                 '利用コードの取得
                                 PassResult = funcGetLogoRequestCode(CommDevId, tmpRes)
                                 If PassResult >= OK_NO Then
-                                    PasswordStatus = IIf(Status = 1, True, False)
+                                    PasswordStatus = (Status = 1)
                                     RequestCode = tmpRes
                                 End If
                             End If
@@ -545,7 +545,7 @@ Partial Public Class MainControlForm
                         If TopFrm Is Nothing Then
                             wfrm.Show(Me)
                         Else
-                            wfrm.Show(CType(TopFrm, IWin32Window))
+                            wfrm.Show(TopFrm)
                         End If
                     End If
                 Else

@@ -654,7 +654,7 @@ Partial Public Class MainControlForm
                         ' 1 means a password is set.
                         If (retPasswordSettings >= 0) Then
                             'ロゴ・パスワード設定画面を開く
-                            PasswordStatus = CBool(IIf(retPasswordStatus = 1, True, False))
+                            PasswordStatus = (retPasswordStatus = 1)
                             RequestCode = retReqCode
                             ShowAnyForm(ViewFromValue.LogoPasswordSettings)
                         End If

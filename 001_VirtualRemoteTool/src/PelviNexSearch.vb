@@ -528,7 +528,7 @@ Public Class PelviNexSearch
                     retval = retval.Substring(0, retval.IndexOf(vbNullChar, StringComparison.Ordinal))
                 End If
 
-                ResultArray.Add(CStr(retval.Clone))
+                ResultArray.Add(retval)
             Next i
         Else
             ResultArray.Add(CStr(retval.Clone))

@@ -114,7 +114,7 @@ Public Class RemoteForm
 		ResFontSize = m_Resources.GetString("CommonFontSize")
 
 		Dim CommonFont As New Font(ResFontName, Single.Parse(ResFontSize), FontStyle.Regular)
-		CommonLib.FormFontInit(CType(Me, Control), CommonFont)
+		CommonLib.FormFontInit(Me, CommonFont)
 
 		' Button True selects the large skin. These offsets must match the ConnectedArea bitmaps
 		' in RemoteImageResBig and RemoteImageResSml.
@@ -384,7 +384,7 @@ Public Class RemoteForm
         ' loop.
         If (e.Button And Windows.Forms.MouseButtons.Left) = Windows.Forms.MouseButtons.Left Then
             ReleaseCapture()
-            Dim intAPTR As Integer = SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HTCAPTION, 0&)
+            SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HTCAPTION, 0&)
         End If
     End Sub
 
@@ -763,12 +763,8 @@ Public Class RemoteForm
                 If RemoteCode <> 0 Then
                     Console.WriteLine("Send Remote:0x" & RemoteCode.ToString("X"))
                     Dim e3 As New VRTActionEventArgs
-                    Dim CmdCode As Short
-                    CmdCode = Nothing
-
-                    CmdCode = RemoteCode
                     e3.UserAction = VRTActionEventArgs.Action.RemoteKey
-                    e3.Param = CmdCode
+                    e3.Param = RemoteCode
                     RaiseEvent VRTUserAction(Me, e3)
                     ' Milliseconds converted to ticks: 500 ms \ 50 gives 10 ticks. Values under 50
                     ' ms give no lockout.

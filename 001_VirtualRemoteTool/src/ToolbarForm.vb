@@ -110,7 +110,7 @@ Public Class ToolbarForm
         picSystemMenu.Location = New Point(x, 0)
         Me.ClientSize = New Size(x + picSystemMenu.Width, picSystemDrag.Height)
 
-        CommonLib.FormFontInit(CType(Me, Control), CommonFont)
+        CommonLib.FormFontInit(Me, CommonFont)
         ctxToolbarMenuStrip.Font = CommonFont
         ctxInputMenuStrip.Font = CommonFont
 
