@@ -200,7 +200,7 @@ Public Class CommSetLanForm
         End If
 
         '-- キー入力が有効な場合の処理
-        If ((e.KeyChar >= "0"c) And (e.KeyChar <= "9"c)) Or (e.KeyChar = ChrW(Keys.Back)) Or (e.KeyChar = ChrW(Keys.Return)) Then
+        If IPAddressInputKeyCheck(CType(AscW(e.KeyChar), Keys)) = True Then
             '-- カーソルの移動
             Dim moveTargetIpNumber As Integer = ipnumber
             Dim edt As TextBox = CType(sender, TextBox)
@@ -242,7 +242,7 @@ Public Class CommSetLanForm
     End Sub
     Private Sub edtLANPort_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles edtLANPort.KeyPress
         '-- キー入力が無効な場合の処理
-        If Not (((e.KeyChar >= "0"c) And (e.KeyChar <= "9"c)) Or (e.KeyChar = ChrW(Keys.Back)) Or (e.KeyChar = ChrW(Keys.Return))) Then e.Handled = True
+        If IPAddressInputKeyCheck(CType(AscW(e.KeyChar), Keys)) <> True Then e.Handled = True
     End Sub
     Private Sub edtLANPort_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles edtLANPort.TextChanged
         ' The port box shares the digit-stripping rule of the address boxes.
@@ -369,10 +369,9 @@ Public Class CommSetLanForm
             ' Keys.D0 to Keys.D9 are 48 to 57, the same numbers as the characters '0' to '9'.
             Case Keys.D0 To Keys.D9                         ' [0]～[9]キー
                 IPAddressInputKeyCheck = True
-            Case Keys.Up, Keys.Left, Keys.Down, _           ' カーソル, BackSpace, Enterキー
-                 Keys.Right, Keys.Back, Keys.Return
-                IPAddressInputKeyCheck = True
-            Case Keys.Decimal, Keys.OemPeriod               ' 「.」キー
+            ' KeyPress gives characters, not keys: the codes of the cursor and "." keys are those of
+            ' characters such as "%" or "n", so only BackSpace and Enter pass besides the digits.
+            Case Keys.Back, Keys.Return                     ' BackSpace, Enterキー
                 IPAddressInputKeyCheck = True
             Case Else                                       ' それ以外
                 IPAddressInputKeyCheck = False
