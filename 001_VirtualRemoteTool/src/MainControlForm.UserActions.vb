@@ -29,8 +29,7 @@ Partial Public Class MainControlForm
         End If
 
         ' Exceptions are written to the console. They are rethrown as ApplicationException only
-        ' when m_wsaData is non-zero, after the flag is reset; otherwise they are swallowed and the
-        ' flag reset below runs.
+        ' when m_wsaData is non-zero; otherwise they are swallowed. The flag is reset either way.
         Try
             Select Case e.UserAction
 
@@ -705,17 +704,14 @@ Partial Public Class MainControlForm
             Console.WriteLine(ex.Message)
             Console.WriteLine(ex.StackTrace)
             If (m_wsaData <> IntPtr.Zero) Then
-                If (Not bEventProc) Then
-                    Process = False
-                End If
                 Throw New ApplicationException(ex.Message)
             End If
+        Finally
+            ' Only the outermost call clears the flag it set at entry.
+            If (Not bEventProc) Then
+                Process = False
+            End If
         End Try
-
-        ' Only the outermost call clears the flag it set at entry.
-        If (Not bEventProc) Then
-            Process = False
-        End If
     End Sub
 #End Region
 
