@@ -679,11 +679,7 @@ Public Class PelviNexSearch
         ' The adapter buffer is freed here, and a native handle that is still open is
         ' destroyed.
         If Not Me.disposed Then
-            If (Me.hConnectPtr <> IntPtr.Zero) Then
-                ConnectSelectDestroy(Me.hConnectPtr)
-                Me.hConnectPtr = IntPtr.Zero
-                DialogCallFlg = 0
-            End If
+            ShowStatus = 0
             If disposing AndAlso Not (Me.component Is Nothing) Then
                 Me.component.Dispose()
             End If
