@@ -8,10 +8,6 @@ Public Class IniFileAccess
 
     ' API function delaration 
     Private Declare Auto Function GetPrivateProfileString Lib "KERNEL32.DLL" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As System.Text.StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-    ''' <summary>
-    ''' GetProfileInt treats a result of 0 as failure. A key stored as 0 therefore reads back as
-    ''' DefaultValue.
-    ''' </summary>
     Private Declare Auto Function GetPrivateProfileInt Lib "KERNEL32" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal nDefault As Integer, ByVal lpFileName As String) As Integer
     Private Declare Auto Function GetPrivateProfileSection Lib "KERNEL32.DLL" (ByVal lpAppName As String, ByVal lpReturnedString As IntPtr, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Private Declare Auto Function WritePrivateProfileString Lib "KERNEL32" (ByVal lpAppName As String, ByVal lpKeyName As String, ByVal lpParameter As String, ByVal lpFileName As String) As Integer
@@ -52,9 +48,6 @@ Public Class IniFileAccess
 
         ' get value
         iResult = IniFileAccess.GetPrivateProfileInt(SelectionName, KeyName, DefaultValue, IniFilePath)
-
-        ' return default value when error occur
-        If iResult = 0 Then iResult = DefaultValue
 
         ' return value
         Return iResult
